@@ -1,0 +1,202 @@
+Namespace DeviceApplication1
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmEntryPhotoGeoref
+    Inherits System.Windows.Forms.Form
+
+    'Form remplace la méthode Dispose pour nettoyer la liste des composants.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Requise par le Concepteur Windows Form
+    Private components As System.ComponentModel.IContainer
+
+    'REMARQUE : la procédure suivante est requise par le Concepteur Windows Form
+    'Elle peut être modifiée à l'aide du Concepteur Windows Form.  
+    'Ne la modifiez pas à l'aide de l'éditeur de code.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmEntryPhotoGeoref))
+        Me.PctPhoto = New System.Windows.Forms.PictureBox()
+        Me.lblLongitude = New System.Windows.Forms.Label()
+        Me.lblLatitude = New System.Windows.Forms.Label()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.LabelFrmTitle = New System.Windows.Forms.Label()
+        Me.btnDataShow = New System.Windows.Forms.PictureBox()
+        Me.PictureBox2 = New System.Windows.Forms.PictureBox()
+        Me.LblAffichage = New System.Windows.Forms.Label()
+        Me.CtlLightGPSTrack = New DeviceApplication1.CtlLightGPSTrack()
+        Me.btnMenu = New System.Windows.Forms.Button()
+        Me.btnRetour = New System.Windows.Forms.Button()
+        Me.btnPos_GPS = New System.Windows.Forms.Button()
+        Me.Label10 = New System.Windows.Forms.Label()
+        Me.lblAltitude = New System.Windows.Forms.Label()
+        Me.lbPrecision = New System.Windows.Forms.Label()
+        Me.lblPrécision = New System.Windows.Forms.Label()
+        Me.Preci = New System.Windows.Forms.Label()
+        Me.preci_cadre = New System.Windows.Forms.Label()
+        Me.SuspendLayout()
+        '
+        'PctPhoto
+        '
+        resources.ApplyResources(Me.PctPhoto, "PctPhoto")
+        Me.PctPhoto.Name = "PctPhoto"
+        '
+        'lblLongitude
+        '
+        resources.ApplyResources(Me.lblLongitude, "lblLongitude")
+        Me.lblLongitude.Name = "lblLongitude"
+        '
+        'lblLatitude
+        '
+        resources.ApplyResources(Me.lblLatitude, "lblLatitude")
+        Me.lblLatitude.Name = "lblLatitude"
+        '
+        'Label4
+        '
+        resources.ApplyResources(Me.Label4, "Label4")
+        Me.Label4.Name = "Label4"
+        '
+        'Label2
+        '
+        resources.ApplyResources(Me.Label2, "Label2")
+        Me.Label2.Name = "Label2"
+        '
+        'LabelFrmTitle
+        '
+        resources.ApplyResources(Me.LabelFrmTitle, "LabelFrmTitle")
+        Me.LabelFrmTitle.Name = "LabelFrmTitle"
+        '
+        'btnDataShow
+        '
+        resources.ApplyResources(Me.btnDataShow, "btnDataShow")
+        Me.btnDataShow.Name = "btnDataShow"
+        '
+        'PictureBox2
+        '
+        resources.ApplyResources(Me.PictureBox2, "PictureBox2")
+        Me.PictureBox2.Name = "PictureBox2"
+        '
+        'LblAffichage
+        '
+        Me.LblAffichage.ForeColor = System.Drawing.Color.Green
+        resources.ApplyResources(Me.LblAffichage, "LblAffichage")
+        Me.LblAffichage.Name = "LblAffichage"
+        '
+        'CtlLightGPSTrack
+        '
+        resources.ApplyResources(Me.CtlLightGPSTrack, "CtlLightGPSTrack")
+        Me.CtlLightGPSTrack.Name = "CtlLightGPSTrack"
+        '
+        'btnMenu
+        '
+        resources.ApplyResources(Me.btnMenu, "btnMenu")
+        Me.btnMenu.BackColor = System.Drawing.SystemColors.ActiveCaptionText
+        Me.btnMenu.ForeColor = System.Drawing.Color.Coral
+        Me.btnMenu.Image = CType(resources.GetObject("btnMenu.Image"), System.Drawing.Image)
+        Me.btnMenu.Name = "btnMenu"
+        '
+        'btnRetour
+        '
+        Me.btnRetour.AutoValidate = System.Windows.Forms.AutoValidate.EnablePreventFocusChange
+        Me.btnRetour.BackColor = System.Drawing.SystemColors.ActiveCaptionText
+        Me.btnRetour.ForeColor = System.Drawing.Color.Coral
+        Me.btnRetour.Image = CType(resources.GetObject("btnRetour.Image"), System.Drawing.Image)
+        resources.ApplyResources(Me.btnRetour, "btnRetour")
+        Me.btnRetour.Name = "btnRetour"
+        '
+        'btnPos_GPS
+        '
+        Me.btnPos_GPS.BackColor = System.Drawing.SystemColors.ActiveCaptionText
+        Me.btnPos_GPS.ForeColor = System.Drawing.Color.Coral
+        Me.btnPos_GPS.Image = CType(resources.GetObject("btnPos_GPS.Image"), System.Drawing.Image)
+        resources.ApplyResources(Me.btnPos_GPS, "btnPos_GPS")
+        Me.btnPos_GPS.Name = "btnPos_GPS"
+        '
+        'Label10
+        '
+        resources.ApplyResources(Me.Label10, "Label10")
+        Me.Label10.Name = "Label10"
+        '
+        'lblAltitude
+        '
+        resources.ApplyResources(Me.lblAltitude, "lblAltitude")
+        Me.lblAltitude.Name = "lblAltitude"
+        '
+        'lbPrecision
+        '
+        resources.ApplyResources(Me.lbPrecision, "lbPrecision")
+        Me.lbPrecision.Name = "lbPrecision"
+        '
+        'lblPrécision
+        '
+        resources.ApplyResources(Me.lblPrécision, "lblPrécision")
+        Me.lblPrécision.Name = "lblPrécision"
+        '
+        'Preci
+        '
+        Me.Preci.BackColor = System.Drawing.Color.DimGray
+        resources.ApplyResources(Me.Preci, "Preci")
+        Me.Preci.Name = "Preci"
+        '
+        'preci_cadre
+        '
+        Me.preci_cadre.BackColor = System.Drawing.Color.LightGray
+        resources.ApplyResources(Me.preci_cadre, "preci_cadre")
+        Me.preci_cadre.Name = "preci_cadre"
+        '
+        'frmEntryPhotoGeoref
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(96.0!, 96.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
+        resources.ApplyResources(Me, "$this")
+        Me.ControlBox = False
+        Me.Controls.Add(Me.Label10)
+        Me.Controls.Add(Me.lblAltitude)
+        Me.Controls.Add(Me.lbPrecision)
+        Me.Controls.Add(Me.lblPrécision)
+        Me.Controls.Add(Me.Preci)
+        Me.Controls.Add(Me.preci_cadre)
+        Me.Controls.Add(Me.btnPos_GPS)
+        Me.Controls.Add(Me.btnRetour)
+        Me.Controls.Add(Me.LblAffichage)
+        Me.Controls.Add(Me.btnDataShow)
+        Me.Controls.Add(Me.CtlLightGPSTrack)
+        Me.Controls.Add(Me.btnMenu)
+        Me.Controls.Add(Me.PictureBox2)
+        Me.Controls.Add(Me.LabelFrmTitle)
+        Me.Controls.Add(Me.lblLongitude)
+        Me.Controls.Add(Me.lblLatitude)
+        Me.Controls.Add(Me.Label4)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.PctPhoto)
+        Me.Name = "frmEntryPhotoGeoref"
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents PctPhoto As System.Windows.Forms.PictureBox
+    Friend WithEvents lblLongitude As System.Windows.Forms.Label
+    Friend WithEvents lblLatitude As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents LabelFrmTitle As System.Windows.Forms.Label
+    Friend WithEvents btnDataShow As System.Windows.Forms.PictureBox
+    Friend WithEvents CtlLightGPSTrack As DeviceApplication1.CtlLightGPSTrack
+    Friend WithEvents btnMenu As System.Windows.Forms.Button
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents LblAffichage As System.Windows.Forms.Label
+    Friend WithEvents btnRetour As System.Windows.Forms.Button
+    Friend WithEvents btnPos_GPS As System.Windows.Forms.Button
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents lblAltitude As System.Windows.Forms.Label
+    Friend WithEvents lbPrecision As System.Windows.Forms.Label
+    Friend WithEvents lblPrécision As System.Windows.Forms.Label
+    Friend WithEvents Preci As System.Windows.Forms.Label
+    Friend WithEvents preci_cadre As System.Windows.Forms.Label
+End Class
+End Namespace
