@@ -70,5 +70,13 @@ Public Class ClsGpsPosition
             Return Math.Round(m_dblAlti.Value, 3)
         End If
     End Function
+    ''' <summary>
+    ''' Horizontal precision in metres, taken as 7 times the HDOP, with 3 decimals.
+    ''' </summary>
+    Public Function roundPrecisionH() As Nullable(Of Double)
+        If Not IsNothing(m_dblDopH) Then
+            Return Math.Round(7 * m_dblDopH.Value, 3)
+        End If
+    End Function
 End Class
 End Namespace

@@ -24,7 +24,15 @@ Partial Class CtlFieldBoolean
         Me.TxtFieldName = New System.Windows.Forms.Label
         Me.BtnFalse = New System.Windows.Forms.PictureBox
         Me.BtnTrue = New System.Windows.Forms.PictureBox
+        Me.txtIdField = New System.Windows.Forms.TextBox
         Me.SuspendLayout()
+        '
+        'txtIdField
+        '
+        Me.txtIdField.Location = New System.Drawing.Point(3, 3)
+        Me.txtIdField.Name = "txtIdField"
+        Me.txtIdField.Size = New System.Drawing.Size(15, 21)
+        Me.txtIdField.Visible = False
         '
         'TxtFieldName
         '
@@ -46,6 +54,7 @@ Partial Class CtlFieldBoolean
         Me.AutoScaleDimensions = New System.Drawing.SizeF(96.0!, 96.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
         Me.BackColor = System.Drawing.SystemColors.AppWorkspace
+        Me.Controls.Add(Me.txtIdField)
         Me.Controls.Add(Me.BtnFalse)
         Me.Controls.Add(Me.BtnTrue)
         Me.Controls.Add(Me.TxtFieldName)
@@ -57,6 +66,7 @@ Partial Class CtlFieldBoolean
     Friend WithEvents TxtFieldName As System.Windows.Forms.Label
     Friend WithEvents BtnFalse As System.Windows.Forms.PictureBox
     Friend WithEvents BtnTrue As System.Windows.Forms.PictureBox
+    Public WithEvents txtIdField As System.Windows.Forms.TextBox
 
 End Class
 End Namespace

@@ -11,8 +11,35 @@ Public Class CtlFieldBoolean
         End Get
         Set(ByVal Value As Boolean)
             Me._ctlvalue = Value
+            ' The first value given, when the form builds the control, is the field's default.
+            If Not _defaultValue.HasValue Then _defaultValue = Value
         End Set
     End Property
+
+    Private _defaultValue As Nullable(Of Boolean)
+    Private _lastValue As Boolean
+
+    Public Property lastValue() As Boolean
+        Get
+            Return _lastValue
+        End Get
+        Set(ByVal value As Boolean)
+            _lastValue = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Unless the field keeps its last value, selects the default again (False when none was given).
+    ''' </summary>
+    Public Sub setDefaultvalue()
+        If Not _lastValue Then
+            If _defaultValue.GetValueOrDefault Then
+                BtnTrue_Click(Me, EventArgs.Empty)
+            Else
+                BtnFalse_Click(Me, EventArgs.Empty)
+            End If
+        End If
+    End Sub
 
 
     Private Sub BtnTrue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnTrue.Click

@@ -25,7 +25,7 @@ Partial Class frmEntryChoixSite
         Me.lstAlfaB = New System.Windows.Forms.ListBox
         Me.txtNom1 = New System.Windows.Forms.TextBox
         Me.lstViewSite = New System.Windows.Forms.ListView
-        Me.CtlLightGPSTrack = New DeviceApplication1.CtlLightGPSTrack
+        Me.CtlLightGPSTrack = New CtlLightGPSTrack
         Me.btnRetour = New System.Windows.Forms.Button
         Me.btn_Plus = New System.Windows.Forms.Button
         Me.btn_Moins = New System.Windows.Forms.Button
@@ -170,7 +170,7 @@ Partial Class frmEntryChoixSite
     Friend WithEvents btn_Plus As System.Windows.Forms.Button
     Friend WithEvents btnRetour As System.Windows.Forms.Button
     Friend WithEvents lstViewSite As System.Windows.Forms.ListView
-    Friend WithEvents CtlLightGPSTrack As DeviceApplication1.CtlLightGPSTrack
+    Friend WithEvents CtlLightGPSTrack As CtlLightGPSTrack
     Friend WithEvents InputPanel1 As Microsoft.WindowsCE.Forms.InputPanel
     Friend WithEvents BtnDataShow As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox

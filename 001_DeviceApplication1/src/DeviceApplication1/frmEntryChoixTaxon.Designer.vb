@@ -26,7 +26,7 @@ Partial Class frmEntryChoixTaxon
         Me.txtNom1 = New System.Windows.Forms.TextBox
         Me.lstViewEsp = New System.Windows.Forms.ListView
         Me.InputPanel1 = New Microsoft.WindowsCE.Forms.InputPanel(Me.components)
-        Me.CtlLightGPSTrack = New DeviceApplication1.CtlLightGPSTrack
+        Me.CtlLightGPSTrack = New CtlLightGPSTrack
         Me.btnRetour = New DeviceApplication1.Button
         Me.btn_Menu = New DeviceApplication1.Button
         Me.btnSuivant1 = New DeviceApplication1.Button
@@ -183,7 +183,7 @@ Partial Class frmEntryChoixTaxon
     Friend WithEvents btnRetour As DeviceApplication1.Button
     Public WithEvents lstViewEsp As System.Windows.Forms.ListView
     Friend WithEvents InputPanel1 As Microsoft.WindowsCE.Forms.InputPanel
-    Friend WithEvents CtlLightGPSTrack As DeviceApplication1.CtlLightGPSTrack
+    Friend WithEvents CtlLightGPSTrack As CtlLightGPSTrack
     Friend WithEvents BtnDataShow As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
     Friend WithEvents BtnPhoto As DeviceApplication1.Button

@@ -26,7 +26,7 @@ Partial Class frmEntryChoixTypeObs
         Me.LabelFrmTitle = New System.Windows.Forms.Label
         Me.PictureBox2 = New System.Windows.Forms.PictureBox
         Me.btnDataShow = New System.Windows.Forms.PictureBox
-        Me.CtlLightGPSTrack = New DeviceApplication1.CtlLightGPSTrack
+        Me.CtlLightGPSTrack = New CtlLightGPSTrack
         Me.btnMenu = New System.Windows.Forms.Button
         Me.btnSuivant = New System.Windows.Forms.Button
         Me.rb_photo = New System.Windows.Forms.RadioButton
@@ -108,7 +108,7 @@ Partial Class frmEntryChoixTypeObs
     Friend WithEvents rb_ObserPonct As System.Windows.Forms.RadioButton
     Friend WithEvents btnMenu As System.Windows.Forms.Button
     Friend WithEvents btnSuivant As System.Windows.Forms.Button
-    Friend WithEvents CtlLightGPSTrack As DeviceApplication1.CtlLightGPSTrack
+    Friend WithEvents CtlLightGPSTrack As CtlLightGPSTrack
     Friend WithEvents LabelFrmTitle As System.Windows.Forms.Label
     Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
     Friend WithEvents btnDataShow As System.Windows.Forms.PictureBox

@@ -36,7 +36,7 @@ Partial Class frmEntryGPS
         Me.btnDataShow = New System.Windows.Forms.PictureBox
         Me.PictureBox2 = New System.Windows.Forms.PictureBox
         Me.lblSécurité = New System.Windows.Forms.Label
-        Me.CtlLightGPSTrack = New DeviceApplication1.CtlLightGPSTrack
+        Me.CtlLightGPSTrack = New CtlLightGPSTrack
         Me.btnRetour = New System.Windows.Forms.Button
         Me.btnRetourMenu = New System.Windows.Forms.Button
         Me.btnSuivant = New System.Windows.Forms.Button
@@ -203,7 +203,7 @@ Partial Class frmEntryGPS
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents btnRetour As System.Windows.Forms.Button
     Friend WithEvents preci_cadre As System.Windows.Forms.Label
-    Friend WithEvents CtlLightGPSTrack As DeviceApplication1.CtlLightGPSTrack
+    Friend WithEvents CtlLightGPSTrack As CtlLightGPSTrack
     Friend WithEvents LabelFrmTitle As System.Windows.Forms.Label
     Friend WithEvents btnDataShow As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox

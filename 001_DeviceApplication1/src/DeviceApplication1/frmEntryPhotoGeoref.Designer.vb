@@ -30,7 +30,7 @@ Partial Class frmEntryPhotoGeoref
         Me.btnDataShow = New System.Windows.Forms.PictureBox()
         Me.PictureBox2 = New System.Windows.Forms.PictureBox()
         Me.LblAffichage = New System.Windows.Forms.Label()
-        Me.CtlLightGPSTrack = New DeviceApplication1.CtlLightGPSTrack()
+        Me.CtlLightGPSTrack = New CtlLightGPSTrack()
         Me.btnMenu = New System.Windows.Forms.Button()
         Me.btnRetour = New System.Windows.Forms.Button()
         Me.btnPos_GPS = New System.Windows.Forms.Button()
@@ -186,7 +186,7 @@ Partial Class frmEntryPhotoGeoref
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents LabelFrmTitle As System.Windows.Forms.Label
     Friend WithEvents btnDataShow As System.Windows.Forms.PictureBox
-    Friend WithEvents CtlLightGPSTrack As DeviceApplication1.CtlLightGPSTrack
+    Friend WithEvents CtlLightGPSTrack As CtlLightGPSTrack
     Friend WithEvents btnMenu As System.Windows.Forms.Button
     Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
     Friend WithEvents LblAffichage As System.Windows.Forms.Label

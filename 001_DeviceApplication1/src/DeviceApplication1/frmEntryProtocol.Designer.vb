@@ -28,7 +28,7 @@ Partial Class frmEntryProtocol
         Me.BtnMenu = New System.Windows.Forms.Button()
         Me.BtnSuivant = New System.Windows.Forms.Button()
         Me.BtnRetour = New System.Windows.Forms.Button()
-        Me.CtlLightGPSTrack = New DeviceApplication1.CtlLightGPSTrack()
+        Me.CtlLightGPSTrack = New CtlLightGPSTrack()
         Me.Keyboard = New System.Windows.Forms.Button()
         Me.PictureBox3 = New System.Windows.Forms.PictureBox()
         Me.SuspendLayout()
@@ -106,7 +106,7 @@ Partial Class frmEntryProtocol
     Friend WithEvents BtnSuivant As System.Windows.Forms.Button
     Friend WithEvents BtnMenu As System.Windows.Forms.Button
     Protected Friend WithEvents PictureBox5 As System.Windows.Forms.PictureBox
-    Friend WithEvents CtlLightGPSTrack As DeviceApplication1.CtlLightGPSTrack
+    Friend WithEvents CtlLightGPSTrack As CtlLightGPSTrack
     Friend WithEvents Keyboard As System.Windows.Forms.Button
     Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
 End Class

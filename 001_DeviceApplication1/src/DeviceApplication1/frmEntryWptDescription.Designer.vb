@@ -32,7 +32,7 @@ Partial Class frmEntryWptDescription
         Me.PictureBox3 = New System.Windows.Forms.PictureBox
         Me.label_WptNom = New System.Windows.Forms.Label
         Me.Label_Description = New System.Windows.Forms.Label
-        Me.CtlLightGPSTrack = New DeviceApplication1.CtlLightGPSTrack
+        Me.CtlLightGPSTrack = New CtlLightGPSTrack
         Me.btnRetour = New DeviceApplication1.Button
         Me.btnMenu = New DeviceApplication1.Button
         Me.btnSuivant = New DeviceApplication1.Button
@@ -156,7 +156,7 @@ Partial Class frmEntryWptDescription
     Friend WithEvents btnMenu As DeviceApplication1.Button
     Friend WithEvents btnRetour As DeviceApplication1.Button
     Friend WithEvents Clavier As System.Windows.Forms.Button
-    Friend WithEvents CtlLightGPSTrack As DeviceApplication1.CtlLightGPSTrack
+    Friend WithEvents CtlLightGPSTrack As CtlLightGPSTrack
     Friend WithEvents LabelFrmTitle As System.Windows.Forms.Label
     Friend WithEvents PtcShowData As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox

@@ -23,7 +23,7 @@ Partial Class frmExport
         Dim resources As New System.ComponentModel.ComponentResourceManager(GetType(frmExport))
         Me.Label1 = New System.Windows.Forms.Label
         Me.btnMenu = New System.Windows.Forms.Button
-        Me.btnRetour = New System.Windows.Forms.Button
+        Me.btnRetour = New Button
         Me.btnSauverXML = New System.Windows.Forms.Button
         Me.btnSauverkml = New System.Windows.Forms.Button
         Me.btnSauverGPX = New System.Windows.Forms.Button
@@ -121,6 +121,6 @@ Partial Class frmExport
     Friend WithEvents btnSauverCSV As System.Windows.Forms.Button
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents btnMenu As System.Windows.Forms.Button
-    Friend WithEvents btnRetour As System.Windows.Forms.Button
+    Friend WithEvents btnRetour As Button
 End Class
 End Namespace

@@ -183,6 +183,8 @@ Partial Class frmListeEsp
     Friend WithEvents btn_Plus As System.Windows.Forms.Button
     Friend WithEvents btn_Moins As System.Windows.Forms.Button
     Friend WithEvents btn_Menu As System.Windows.Forms.Button
+    Friend WithEvents btnRetourMenu As System.Windows.Forms.Button
+    Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
 
 End Class
 End Namespace

@@ -109,5 +109,17 @@ Public Class frmListeEsp
     Private Sub btn_Menu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Menu.Click
         FormMain.Show()
     End Sub
+
+    Private Sub lstListEsp_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstEsp.SelectedIndexChanged
+        ' The previous species is kept when the selection is cleared.
+        If lstEsp.SelectedIndex > -1 Then
+            Me.Contsta = Me.lstEsp.SelectedItem.ToString()
+        End If
+
+    End Sub
+
+    Private Sub btnRetourMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRetourMenu.Click
+        FormMain.Show()
+    End Sub
 End Class
 End Namespace

@@ -36,10 +36,10 @@ Partial Class frmNouvSite
         Me.Label3 = New System.Windows.Forms.Label
         Me.PictureBox1 = New System.Windows.Forms.PictureBox
         Me.PictureBox2 = New System.Windows.Forms.PictureBox
-        Me.btnRetour = New System.Windows.Forms.Button
-        Me.btnRetourMenu = New System.Windows.Forms.Button
-        Me.btnAjouterNouvoSite = New System.Windows.Forms.Button
-        Me.btnPos_GPS = New System.Windows.Forms.Button
+        Me.btnRetour = New Button
+        Me.btnRetourMenu = New Button
+        Me.btnAjouterNouvoSite = New Button
+        Me.btnPos_GPS = New Button
         Me.SuspendLayout()
         '
         'Label10

@@ -20,7 +20,7 @@ Partial Class frmSaisie
     'Ne la modifiez pas à l'aide de l'éditeur de code.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim resources As System.Resources.ComponentResourceManager = New System.Resources.ComponentResourceManager(GetType(frmSaisie))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmSaisie))
         Me.lblEsp = New System.Windows.Forms.Label()
         Me.dgGrid = New System.Windows.Forms.DataGrid()
         Me.lblDate = New System.Windows.Forms.Label()
@@ -183,6 +183,14 @@ Partial Class frmSaisie
     Friend WithEvents rb_nbreInd As System.Windows.Forms.RadioButton
     Friend WithEvents cb_Indix As System.Windows.Forms.ComboBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblDateObs As System.Windows.Forms.Label
+    Friend WithEvents lblNomEsp As System.Windows.Forms.Label
+    Friend WithEvents lblIdObs As System.Windows.Forms.Label
+    Friend WithEvents txtIdObs As System.Windows.Forms.TextBox
+    Friend WithEvents DUp_IndAb As System.Windows.Forms.DomainUpDown
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents DUp_NbInd As System.Windows.Forms.NumericUpDown
+    Private mainMenu1 As System.Windows.Forms.MainMenu
 
 End Class
 End Namespace

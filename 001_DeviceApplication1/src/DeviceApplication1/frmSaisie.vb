@@ -8,6 +8,7 @@ Public Class frmSaisie
 
     Public val_Ind1 As String
     Public val_Ind2 As String
+    Public val_Ind As String
 
     Public malongitude As String
     Public malatitude As String

@@ -27,10 +27,10 @@ Partial Class frmTable
         Me.TextBox2 = New System.Windows.Forms.TextBox
         Me.wOpenFileDialog = New System.Windows.Forms.OpenFileDialog
         Me.btnAffichGM = New System.Windows.Forms.Button
-        Me.btnSauverkml = New System.Windows.Forms.Button
+        Me.btnSauverkml = New Button
         Me.btnSupprimer = New System.Windows.Forms.Button
         Me.btnSauverXML = New System.Windows.Forms.Button
-        Me.btnSauverCSV = New System.Windows.Forms.Button
+        Me.btnSauverCSV = New Button
         Me.btnRetourMenu = New System.Windows.Forms.Button
         Me.SuspendLayout()
         '
@@ -155,10 +155,10 @@ Partial Class frmTable
     Friend WithEvents dgGrid2 As System.Windows.Forms.DataGrid
     Friend WithEvents btnRetourMenu As System.Windows.Forms.Button
     Friend WithEvents SaveFileDialog As System.Windows.Forms.SaveFileDialog
-    Friend WithEvents btnSauverCSV As System.Windows.Forms.Button
+    Friend WithEvents btnSauverCSV As Button
     Friend WithEvents btnSauverXML As System.Windows.Forms.Button
     Friend WithEvents btnSupprimer As System.Windows.Forms.Button
-    Friend WithEvents btnSauverkml As System.Windows.Forms.Button
+    Friend WithEvents btnSauverkml As Button
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
     Friend WithEvents wOpenFileDialog As System.Windows.Forms.OpenFileDialog

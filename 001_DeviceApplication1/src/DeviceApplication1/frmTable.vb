@@ -9,7 +9,7 @@ Public Class frmTable
     ''' Last path chosen for placemark files; the XML dialog is prefilled with it.
     ''' </summary>
     Private pFichierEnCours2 As String
-    Private mdatasource As New DataTable
+    Friend mdatasource As New DataTable
     Dim x As Integer
     Dim DateNom As String
     Dim FichNom As String

@@ -30,12 +30,12 @@ Partial Class frmTaxon
         Me.txtFilename = New System.Windows.Forms.TextBox
         Me.MainMenu1 = New System.Windows.Forms.MainMenu
         Me.Label1 = New System.Windows.Forms.Label
-        Me.btnRetour = New System.Windows.Forms.Button
-        Me.btnBrowse = New System.Windows.Forms.Button
-        Me.btOkSupEsp = New System.Windows.Forms.Button
-        Me.btnOK = New System.Windows.Forms.Button
-        Me.btnLoad = New System.Windows.Forms.Button
-        Me.btnRetourMenu = New System.Windows.Forms.Button
+        Me.btnRetour = New Button
+        Me.btnBrowse = New Button
+        Me.btOkSupEsp = New Button
+        Me.btnOK = New Button
+        Me.btnLoad = New Button
+        Me.btnRetourMenu = New Button
         Me.BindingSource1 = New System.Windows.Forms.BindingSource(Me.components)
         CType(Me.BindingSource1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()

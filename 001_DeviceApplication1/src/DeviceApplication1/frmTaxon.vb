@@ -96,5 +96,49 @@ Public Class frmTaxon
         Me.Hide()
         frmChoixParametre.Show()
     End Sub
+    Private Sub btnRetour_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        frmListeEsp.lstEsp.Items.Clear() ' Init liste par défaut
+        Dim i As Integer
+        Dim j As Integer
+        For i = 0 To lstListEsp.Items.Count - 1 ' Redéfinir liste par défaut
+            frmListeEsp.lstEsp.Items.Add(lstListEsp.Items.Item(i))
+        Next
+        Dim strTab() As String
+        ' With an empty list Count - 1 is -1, which gives a zero-length array, so the loops below
+        ' do nothing.
+        ReDim strTab(frmListeEsp.lstEsp.Items.Count - 1) ' Nombre d'éléments de la  listEsp par défaut
+        Dim strTabMax1() As String
+        ReDim strTabMax1(frmListeEsp.lstEsp.Items.Count - 1)
+        For i = 0 To frmListeEsp.lstEsp.Items.Count - 1
+            strTab(i) = CStr(frmListeEsp.lstEsp.Items(i)) ' Remplissage du tableau 
+            strTabMax1(i) = ""
+        Next
+        ' The target list is emptied only after its items are copied into strTab, then refilled in
+        ' sorted order.
+        frmListeEsp.lstEsp.Items.Clear() ' Nettoyage
+        Dim strTemp2 As String
+        ' Selection-style sort, case-insensitive: whenever strTab(i) sorts before a later entry
+        ' they swap, so each slot i ends up holding the largest remaining string. The array ends
+        ' in descending order, e.g. {"b","A","c"} becomes {"c","b","A"}.
+        For i = LBound(strTab) To UBound(strTab)
+            For j = LBound(strTab) To UBound(strTab)
+                If (j >= i) Then ' comparer uniquement les chaine "Suivante" dans le cadre du tableau
+                    If (StrComp(strTab(i), strTab(j), CompareMethod.Text) = -1) Then  ' Fonction de classement des strings par ordre alpha
+                        strTemp2 = strTab(i)
+                        strTab(i) = strTab(j)
+                        strTab(j) = strTemp2
+                    End If
+                End If
+            Next
+        Next
+        ' Adding from the last index back turns the descending array into ascending order, e.g. A,
+        ' b, c.
+        For i = UBound(strTab) To LBound(strTab) Step -1
+            frmListeEsp.lstEsp.Items.Add(strTab(i))
+        Next i
+
+        Me.Hide()
+        FormMain.Show()
+    End Sub
 End Class
 End Namespace

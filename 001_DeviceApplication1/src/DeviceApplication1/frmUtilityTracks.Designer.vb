@@ -28,7 +28,7 @@ Partial Class frmUtilityTracks
         Me.BtnSaveTrack = New System.Windows.Forms.Button
         Me.BtnClearTrack = New System.Windows.Forms.Button
         Me.BtnStopSaveTrack = New System.Windows.Forms.Button
-        Me.btnRetour = New System.Windows.Forms.Button
+        Me.btnRetour = New Button
         Me.btn_Menu = New System.Windows.Forms.Button
         Me.SuspendLayout()
         '
@@ -119,7 +119,7 @@ Partial Class frmUtilityTracks
     Friend WithEvents BtnSaveTrack As System.Windows.Forms.Button
     Friend WithEvents BtnClearTrack As System.Windows.Forms.Button
     Friend WithEvents BtnStopSaveTrack As System.Windows.Forms.Button
-    Friend WithEvents btnRetour As System.Windows.Forms.Button
+    Friend WithEvents btnRetour As Button
     Friend WithEvents btn_Menu As System.Windows.Forms.Button
     Friend WithEvents lb_Track As System.Windows.Forms.TextBox
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox

@@ -171,5 +171,9 @@ Partial Class frmZoneLieu
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents btn_Moins As System.Windows.Forms.Button
     Friend WithEvents btn_Plus As System.Windows.Forms.Button
+    Friend WithEvents btnBrowse As System.Windows.Forms.Button
+    Friend WithEvents btnLoad As System.Windows.Forms.Button
+    Friend WithEvents txtFilename As System.Windows.Forms.TextBox
+    Private mainMenu1 As System.Windows.Forms.MainMenu
 End Class
 End Namespace

@@ -1,3 +1,4 @@
+Imports System.IO
 Namespace DeviceApplication1
 ''' <summary>
 ''' Site picker. Each list entry is split as "name;longitude;latitude;altitude" into the Public
@@ -136,6 +137,36 @@ Public Class frmZoneLieu
 
     Private Sub btn_Plus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Plus.Click
         lstAlfaB.TopIndex = lstAlfaB.TopIndex + 1
+    End Sub
+
+    Private Sub btnBrowse_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
+        OpenFileDialog.ShowDialog()
+        txtFilename.Text = OpenFileDialog.FileName
+    End Sub
+
+    Private Sub btnLoad_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLoad.Click
+        If Not txtFilename.Text = "" Then
+            Try
+                'Load a file into the listbox
+                Me.lstSite.Items.Clear()
+                ' Every line, blank ones included, becomes one list item.
+                Using myFileStreamReader As StreamReader = New StreamReader(txtFilename.Text)
+                    Dim tmp As String
+                    Do
+                        tmp = myFileStreamReader.ReadLine
+                        If tmp IsNot Nothing Then
+                            lstSite.Items.Add(tmp.ToString)
+                        End If
+                    Loop Until tmp Is Nothing
+                    myFileStreamReader.Close()
+                End Using
+
+            Catch ex As Exception
+                ' Read failures only reach the console, and the list stays cleared.
+                Console.WriteLine("Le fichier ne peut être lu !")
+                Console.WriteLine(ex.Message)
+            End Try
+        End If
     End Sub
 End Class
 End Namespace

@@ -395,7 +395,7 @@ Public Class ClsListObservations
 
     Private m_lstStations As New List(Of ClsStation)
 
-    Public Function ExportListObsTOXML() As String
+    Public Function ExportListObsTOXML(Optional ByVal isMultiSpecies As Boolean = False) As String
         Try
             'on remplit le Xmlwriter avec les données du Releve
             'Pour avoir le XML directement sous forme d'une chaine de caracteres
@@ -414,7 +414,7 @@ Public Class ClsListObservations
             writer.WriteProcessingInstruction("xml", "version=""1.0"" encoding=""utf-8"" standalone=""yes""")
             writer.WriteStartElement("RELEVES")
             For Each ogeo As ClsStation In m_lstStations
-                writer = ogeo.ExportStaToXML(writer)
+                writer = ogeo.ExportStaToXML(writer, isMultiSpecies)
             Next
             writer.WriteEndElement() 'RELEVES
             writer.WriteEndDocument()
@@ -428,10 +428,6 @@ Public Class ClsListObservations
 #Region " Constructeurs "
 
     Public Sub New()
-    End Sub
-
-    Public Sub New(ByVal lstObservations As List(Of ClsStation))
-        m_lstStations = lstObservations
     End Sub
 
     ''' <summary>
@@ -523,6 +519,35 @@ Public Class ClsObservation
     Dim m_Field2Unit As String
     Dim m_Field2Value As String
 
+    Dim m_fieldsList As New List(Of clsProtocolFieldValue)
+
+    ''' <summary>
+    ''' Writes one WHAT element: TAXON only for a multispecies protocol, then one OBSERVATION per
+    ''' field value, as the string constructor reads it back.
+    ''' </summary>
+    Public Function ExportObsToXML(ByRef writer As XmlWriter, ByVal isMultiSpecies As Boolean) As XmlWriter
+        writer.WriteStartElement("WHAT")
+        If isMultiSpecies Then
+            writer.WriteStartElement("TAXON")
+            writer.WriteElementString("TAXON_ID", m_WhatTaxonId.ToString)
+            writer.WriteElementString("TAXON_NAME", m_WhatTaxonName)
+            writer.WriteElementString("QUALITY", m_Quality)
+            writer.WriteElementString("PHOTO", m_Photo)
+            writer.WriteEndElement() 'TAXON
+        End If
+        writer.WriteStartElement("OBSERVATIONS")
+        For Each oField As clsProtocolFieldValue In m_fieldsList
+            writer.WriteStartElement("OBSERVATION")
+            writer.WriteAttributeString("Id", oField.fieldId.ToString)
+            writer.WriteElementString("NAME", oField.fieldName)
+            writer.WriteElementString("VALUE", oField.fieldValue)
+            writer.WriteEndElement() 'OBSERVATION
+        Next
+        writer.WriteEndElement() 'OBSERVATIONS
+        writer.WriteEndElement() 'WHAT
+        Return writer
+    End Function
+
     ''' <summary>
     ''' Writes one WHAT element whose layout the string constructor expects: TAXON first, then
     ''' OBSERVATIONS with observations Id 1 and 2.
@@ -575,14 +600,25 @@ Public Class ClsObservation
     Public Sub New()
     End Sub
 
+    Public Sub New(ByVal fieldsValues As List(Of clsProtocolFieldValue))
+        m_fieldsList = fieldsValues
+    End Sub
+
+    Public Sub New(ByVal itaxonId As Nullable(Of Integer), ByVal sTaxonName As String, ByVal Quality As String, ByVal Photo As String, ByVal fieldsValues As List(Of clsProtocolFieldValue))
+        m_WhatTaxonId = itaxonId
+        m_WhatTaxonName = sTaxonName
+        m_Quality = Quality
+        m_Photo = Photo
+        m_fieldsList = fieldsValues
+    End Sub
+
     Public Sub New(ByVal itaxonId As Nullable(Of Integer), ByVal sTaxonName As String, ByVal Quality As String, ByVal Photo As String, ByVal ProtocolName As String, ByVal Field1Name As String, ByVal Field1Type As String, ByVal Field1Unit As String, ByVal Field1Value As String, ByVal Field2Name As String, ByVal Field2Type As String, ByVal Field2Unit As String, ByVal Field2Value As String)
         InitWhat(itaxonId, sTaxonName, Quality, Photo, ProtocolName, Field1Name, Field1Type, Field1Unit, Field1Value, Field2Name, Field2Type, Field2Unit, Field2Value)
     End Sub
 
     ''' <summary>
-    ''' All thirteen values are evaluated before InitWhat runs. If any node is missing, no field is
-    ''' set, the error only goes to the console, and the object is left with every field Nothing
-    ''' instead of failing.
+    ''' Reads the WHAT element that ExportObsToXML(writer, isMultiSpecies) writes. If a node is
+    ''' missing, the error only goes to the console and the object keeps what was read so far.
     ''' </summary>
     Public Sub New(ByVal sXmlObservation As String)
         Try
@@ -593,21 +629,17 @@ Public Class ClsObservation
             Dim xmlStationReader As New StringReader(sXmlObservation)
             xmlObs.Load(xmlStationReader)
 
-            'what
-            '<what>
-            InitWhat(ClsFunctions.GetNodeTypeInteger(xmlObs, "/WHAT/TAXON/TAXON_ID"), _
-                xmlObs.SelectNodes("/WHAT/TAXON/TAXON_NAME").Item(0).InnerText, _
-                xmlObs.SelectNodes("/WHAT/TAXON/QUALITY").Item(0).InnerText, _
-                xmlObs.SelectNodes("/WHAT/TAXON/PHOTO").Item(0).InnerText, _
-                DirectCast(xmlObs.SelectNodes("/WHAT/OBSERVATIONS").Item(0), XmlElement).GetAttribute("Protocol_Name"), _
-                xmlObs.SelectNodes("/WHAT/OBSERVATIONS/OBSERVATION [@Id= '1' ]/NAME").Item(0).InnerText, _
-                xmlObs.SelectNodes("/WHAT/OBSERVATIONS/OBSERVATION [@Id= '1' ]/TYPE").Item(0).InnerText, _
-                xmlObs.SelectNodes("/WHAT/OBSERVATIONS/OBSERVATION [@Id= '1' ]/UNIT").Item(0).InnerText, _
-                xmlObs.SelectNodes("/WHAT/OBSERVATIONS/OBSERVATION [@Id= '1' ]/VALUE").Item(0).InnerText, _
-                xmlObs.SelectNodes("/WHAT/OBSERVATIONS/OBSERVATION [@Id= '2' ]/NAME").Item(0).InnerText, _
-                xmlObs.SelectNodes("/WHAT/OBSERVATIONS/OBSERVATION [@Id= '2' ]/TYPE").Item(0).InnerText, _
-                xmlObs.SelectNodes("/WHAT/OBSERVATIONS/OBSERVATION [@Id= '2' ]/UNIT").Item(0).InnerText, _
-                xmlObs.SelectNodes("/WHAT/OBSERVATIONS/OBSERVATION [@Id= '2' ]/VALUE").Item(0).InnerText)
+            'what: TAXON is there for a multispecies protocol only
+            If xmlObs.SelectNodes("/WHAT/TAXON").Count > 0 Then
+                m_WhatTaxonId = ClsFunctions.GetNodeTypeInteger(xmlObs, "/WHAT/TAXON/TAXON_ID")
+                m_WhatTaxonName = xmlObs.SelectNodes("/WHAT/TAXON/TAXON_NAME").Item(0).InnerText
+                m_Quality = xmlObs.SelectNodes("/WHAT/TAXON/QUALITY").Item(0).InnerText
+                m_Photo = xmlObs.SelectNodes("/WHAT/TAXON/PHOTO").Item(0).InnerText
+            End If
+            For Each xnObs As XmlNode In xmlObs.SelectNodes("/WHAT/OBSERVATIONS/OBSERVATION")
+                m_fieldsList.Add(New clsProtocolFieldValue(CShort(xnObs.Attributes("Id").Value), _
+                    xnObs.SelectSingleNode("NAME").InnerText, xnObs.SelectSingleNode("VALUE").InnerText))
+            Next
         Catch ex As Exception
             Console.Write(ex.ToString)
         End Try
@@ -636,6 +668,15 @@ Public Class ClsObservation
 #End Region
 
 #Region " Properties "
+
+    Public Property fieldsList() As List(Of clsProtocolFieldValue)
+        Get
+            Return m_fieldsList
+        End Get
+        Set(ByVal Value As List(Of clsProtocolFieldValue))
+            m_fieldsList = Value
+        End Set
+    End Property
 
     Public Property WhatTaxonId() As Nullable(Of Integer)
         Get

@@ -164,8 +164,8 @@ Module ClsFunctions
                     row(2) = oSta.Whendate
 
                     If bHasTaxonName Then
-                        If (Not IsNothing(CType(oSta.WhatLst.Item(l), ClsWho).WhatTaxonName)) Then
-                            row(3) = CType(oSta.WhatLst.Item(l), ClsWho).WhatTaxonName
+                        If (Not IsNothing(CType(oSta.WhatLst.Item(l), ClsObservation).WhatTaxonName)) Then
+                            row(3) = CType(oSta.WhatLst.Item(l), ClsObservation).WhatTaxonName
                         Else
                             row(3) = ""
                         End If
@@ -180,7 +180,7 @@ Module ClsFunctions
                     ' column. Station values then land at k, which must be the "Wpt" column.
                     ' Example: multiSpecies with two fields gives StaIndex, ObsIndex, Date, Taxon,
                     ' F1, F2, Wpt..., so k runs 4 to 5 and ends at 6, under Wpt.
-                    For j = 0 To CType(oSta.WhatLst.Item(l), ClsWho).fieldsList.Count - 1
+                    For j = 0 To CType(oSta.WhatLst.Item(l), ClsObservation).fieldsList.Count - 1
                         Dim colName As String = dt.Columns(k).ColumnName
                         Dim colVal As String = getFieldValueFromKey(colName, oSta.WhatLst.Item(l).fieldsList)
                         row(k) = colVal

@@ -1,3 +1,4 @@
+Imports Button = DeviceApplication1.Button
 Imports System
 Imports Microsoft.WindowsCE.Forms
 Imports System.Resources

@@ -81,7 +81,7 @@ Public Class frmEntryChoixProtocol
 #End Region
 
 #Region "List of available protocols display"
-  Private Sub frmEntryChoixProtocol_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
+  Private Sub frmEntryChoixProtocol_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus, Me.Activated
     Previous = Me.Name
     If olistProtocoles Is Nothing Then
       olistProtocoles = New clsProtocolesList(FormMain.NSDossier & "XML_ProtocolDef.xml")

@@ -220,7 +220,7 @@ Public Class frmEntryChoixSite
         End If
     End Sub
 
-    Private Sub frmEntryChoixSite_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
+    Private Sub frmEntryChoixSite_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus, Me.Activated
         Fonctions.previous = Me.Name
     End Sub
 

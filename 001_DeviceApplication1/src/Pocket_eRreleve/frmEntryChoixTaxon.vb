@@ -30,7 +30,7 @@ Public Class frmEntryChoixTaxon
 
 
             ' The database file is looked up in the folder that holds the executable.
-            wExePath = [Assembly].GetExecutingAssembly().GetName().CodeBase
+            wExePath = [Assembly].GetExecutingAssembly().Location
             wStartupPath = System.IO.Path.GetDirectoryName(wExePath)
 
             gFichierBase = System.IO.Path.Combine(wStartupPath, "Pocket eReleve.sdf")

@@ -98,7 +98,7 @@ Public Class frmEntryChoixTypeObs
         Me.Hide()
     End Sub
 
-    Private Sub frmEntryChoixTypeObs_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus
+    Private Sub frmEntryChoixTypeObs_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus, MyBase.Activated
         previous = Me.Name
     End Sub
 

@@ -79,7 +79,7 @@ Public Class frmEntryPhotoGeoref
     ''' <summary>
     ''' Refreshes the fix each time the screen regains focus.
     ''' </summary>
-    Private Sub frmPhotoGeoref_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.GotFocus
+    Private Sub frmPhotoGeoref_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.GotFocus, Me.Activated
 
         actualiserGPS()
     End Sub

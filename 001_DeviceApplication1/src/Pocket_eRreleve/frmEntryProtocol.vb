@@ -709,7 +709,7 @@ Public Class frmEntryProtocol
     ''' <summary>
     ''' Records this form as the previous screen.
     ''' </summary>
-    Private Sub frmEntryProtocol_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
+    Private Sub frmEntryProtocol_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus, Me.Activated
         Fonctions.previous = Me.Name
     End Sub
 End Class

@@ -82,7 +82,7 @@ Public Class frmEntryWptDescription
 
     End Sub
 
-    Private Sub frmEntryWptDescription_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus
+    Private Sub frmEntryWptDescription_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus, MyBase.Activated
         Fonctions.previous = Me.Name
     End Sub
 

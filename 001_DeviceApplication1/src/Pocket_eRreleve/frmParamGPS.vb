@@ -535,6 +535,13 @@ Public Class frmParamGPS
     End Sub
 
 
+    ''' <summary>
+    ''' The current GPS parameters as text: latitude;longitude;altitude;HDOP.
+    ''' </summary>
+    Private Function ReadGPSParams() As String
+        Return oCurrentGpsPosition.latitude() & ";" & oCurrentGpsPosition.longitude() & ";" & oCurrentGpsPosition.altitude() & ";" & oCurrentGpsPosition.dopH()
+    End Function
+
     Private Sub frmParamGPS_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = System.Windows.Forms.Keys.Up Then
         End If

@@ -1,3 +1,4 @@
+Imports Button = DeviceApplication1.Button
 Namespace Pocket_eRreleve
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmParamNewSite
