@@ -2,8 +2,7 @@
  * calls through a VB Declare to show the battery level. Built as libcoredll.so and reached through
  * Mono's <dllmap dll="Coredll.dll" target="libcoredll.so"/>. It reads the first battery and the
  * mains adapter from /sys/class/power_supply; with no battery it reports "on AC, battery unknown"
- * (BatteryLifePercent 255). The folder can be changed with the environment variable
- * POWER_SUPPLY_DIR (for tests). */
+ * (BatteryLifePercent 255). */
 #include <dirent.h>
 #include <stdio.h>
 #include <stdlib.h>
@@ -25,8 +24,7 @@ typedef struct {
 
 static const char *power_dir(void)
 {
-    const char *dir = getenv("POWER_SUPPLY_DIR");
-    return dir && *dir ? dir : "/sys/class/power_supply";
+    return "/sys/class/power_supply";
 }
 
 /* Reads a small text file into buf; returns 1 on success. */

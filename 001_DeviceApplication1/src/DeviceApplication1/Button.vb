@@ -66,6 +66,9 @@ Public Class Button
             Me.ClientSize.Width - Me.m_Image.Width) / 2, ( _
             Me.ClientSize.Height - Me.m_Image.Height) / 2, Me.Size.width, Me.Size.height), _
             0, 0, Me.Size.Width, Me.Size.Height, GraphicsUnit.Pixel, TransparentAttrbiutes)
+        Else
+            ' Without an image the caption tells the buttons apart.
+            TextRenderer.DrawText(e.Graphics, Me.Text, Me.Font, Me.ClientRectangle, Me.ForeColor)
         End If
         MyBase.OnPaint(e)
     End Sub
