@@ -45,6 +45,11 @@ Public Module TestSupport
         GetType(FormMain).GetMethod("FormMain_Load", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(main, {main, EventArgs.Empty})
     End Sub
 
+    ''' <summary>A control of a form by its name, as a person finds it on the screen.</summary>
+    Public Function Find(Of T As Windows.Forms.Control)(ByVal form As Windows.Forms.Control, ByVal name As String) As T
+        Return CType(form.Controls.Find(name, True)(0), T)
+    End Function
+
     Public Function NewStation(ByVal wpt As String) As ClsStation
         Return New ClsStation(New DateTime(2026, 12, 15, 10, 30, 0), wpt, 5.7321, 45.2104, 215.5, 1.2, 8.4, 3, "Mare de la Croix", "berge", 1, "Alice", 2, "Mares 2026", 1)
     End Function
