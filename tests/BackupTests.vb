@@ -44,6 +44,24 @@ Public Class BackupTests
     End Sub
 
     <Fact>
+    Public Sub ADayRestoredAndSavedWithoutOpeningTheChooserKeepsItsObservations()
+        NewDataFolder()
+        Dim loutre As New ClsListObservations
+        loutre.AddOneObjectStation(NewStation("WPT3"))
+        oProtocolsCurrentListObs.Add("Loutre", loutre)
+        Fonctions.SaveDataInBackupFiles()
+
+        DefaultForm(Of frmEntryChoixProtocol)().olistProtocoles = Nothing
+        oProtocolsCurrentListObs = Nothing
+        LoadMainForm()
+        Fonctions.SaveDataInBackupFiles()
+        oProtocolsCurrentListObs = Nothing
+        LoadMainForm()
+
+        Assert.Equal("WPT3", CType(oProtocolsCurrentListObs("Loutre"), ClsListObservations).lstStations(0).WhereName)
+    End Sub
+
+    <Fact>
     Public Sub AnEmptyListWritesNoBackupFile()
         Dim folder As String = NewDataFolder()
         oProtocolsCurrentListObs.Add("Mares", New ClsListObservations)

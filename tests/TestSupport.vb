@@ -9,7 +9,7 @@ Imports System.Reflection
 ''' </summary>
 Public Module TestSupport
 
-    Public ReadOnly DataSource As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "001_DeviceApplication1", "src", "Data")
+    Public ReadOnly DataSource As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data")
 
     ''' <summary>
     ''' The default instance the program reaches as FormName (My.Forms.FormName of App.exe).

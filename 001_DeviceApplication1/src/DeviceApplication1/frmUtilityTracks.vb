@@ -87,7 +87,8 @@ Public Class frmUtilityTracks
         ' Get the registry key of the Power Management
         oRegKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("System\CurrentControlSet\Control\Power\Timeouts", True)
 
-        ' If the key is absent, OpenSubKey returns Nothing and this line throws.
+        ' Without that key (no Windows CE power registry, as on Linux) nothing is changed.
+        If oRegKey Is Nothing Then Exit Sub
         dVal = CDec(oRegKey.GetValue("BattSuspendTimeout"))
         ' Check if you should enable/disable power management
         If bEnable = True Then

@@ -175,12 +175,12 @@ Module ClsFunctions
                     End If
 
 
-                    ' Field values are written by position from column k onward, so each
-                    ' observation's fieldsList must hold exactly one entry per protocol field
-                    ' column. Station values then land at k, which must be the "Wpt" column.
+                    ' One pass per protocol field column (all columns but the 9 station ones),
+                    ' each filled by name, so station values then land at k, the "Wpt" column,
+                    ' even when an observation lacks a field or holds an extra one.
                     ' Example: multiSpecies with two fields gives StaIndex, ObsIndex, Date, Taxon,
                     ' F1, F2, Wpt..., so k runs 4 to 5 and ends at 6, under Wpt.
-                    For j = 0 To CType(oSta.WhatLst.Item(l), ClsObservation).fieldsList.Count - 1
+                    For j = 0 To dt.Columns.Count - 10 - k
                         Dim colName As String = dt.Columns(k).ColumnName
                         Dim colVal As String = getFieldValueFromKey(colName, oSta.WhatLst.Item(l).fieldsList)
                         row(k) = colVal

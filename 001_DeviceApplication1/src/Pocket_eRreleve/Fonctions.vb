@@ -710,6 +710,11 @@ Module Fonctions
     Public Sub SaveObservation(ByVal strDirectoryName As String, ByRef oListObs As ClsListObservations, ByVal indice As String)
         Dim strDate As String = Now.ToString("yyMMdd")
         If Not IsNothing(oListObs) AndAlso oListObs.lstStations.Count > 0 Then
+            ' The protocols are read only by the entry chooser; a day restored and saved without
+            ' opening it needs them too.
+            If IsNothing(frmEntryChoixProtocol.olistProtocoles) Then
+                frmEntryChoixProtocol.olistProtocoles = New clsProtocolesList(FormMain.NSDossier & "XML_ProtocolDef.xml")
+            End If
             If IO.File.Exists(strDirectoryName & "RecupObs_" & indice & "_" & strDate & ".nsml") Then
                 IO.File.Delete(strDirectoryName & "RecupObs_" & indice & "_" & strDate & ".nsml")
             End If

@@ -158,7 +158,6 @@ Public Class FormMain
             Try
                 CreateDataTable(NSDossier & "ListeObservateurs.txt", frmParamObservateur.dtObs)
                 LoadFile(NSDossier & "ListeObservateurs.txt", frmParamObservateur.CmbObs1)
-                LoadFile(NSDossier & "ListeObservateurs.txt", frmParamObservateur.CmbProj)
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Pocket eRelevé")
             End Try

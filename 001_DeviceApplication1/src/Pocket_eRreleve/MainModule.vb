@@ -97,6 +97,9 @@ Module MainModule
             fSplashScreen.Hide()
             ' The splash is closed before Application.Run, so FormMain owns the message loop.
             fSplashScreen.Close()
+            ' Desktop WinForms catches an exception of a handler itself; thrown again, it leaves
+            ' Application.Run and reaches the Catch below, as on the device.
+            AddHandler Application.ThreadException, Sub(sender, e) Throw e.Exception
             Application.Run(FormMain)
 
         Catch ex As Exception
@@ -112,6 +115,8 @@ Module MainModule
             End Try
 
             Try
+                ' The summary lists the backups that the next start of the day reads back.
+                Fonctions.SaveObservation(FormMain.NSDossier, oProtocolsCurrentListObs.Keys)
                 For Each de As DictionaryEntry In oProtocolsCurrentListObs
                     Dim key As String = CType(de.Key, String)
                     Fonctions.SaveObservation(FormMain.NSDossier, CType(de.Value, ClsListObservations), key)

@@ -52,12 +52,18 @@ Public Class frmDataObsTable
             ' initDataGrid hides by giving them zero width.
             wStaId = CInt(dgGrid2.Item(dgGrid2.CurrentCell.RowNumber, 0))
             wObs = CInt(dgGrid2.Item(dgGrid2.CurrentCell.RowNumber, 1))
+            ' Mono keeps a selected row's index across the rebinding below; the next tap in the
+            ' shorter table then throws in the grid and ends the program.
+            dgGrid2.UnSelect(dgGrid2.CurrentCell.RowNumber)
             If dgGrid2.VisibleRowCount > 0 Then
                 ' A station holding a single observation is removed whole, so no station is left
                 ' with an empty list.
                 wSta = CType(oProtocolsCurrentListObs(frmEntryChoixProtocol.selectedProtocolId), ClsListObservations).lstStations(wStaId).WhatLst.Count
                 If wSta = 1 Then
                     CType(oProtocolsCurrentListObs(frmEntryChoixProtocol.selectedProtocolId), ClsListObservations).lstStations.RemoveAt(wStaId)
+                    ' As frmEntryFin's undo does: back on the entry screens, the next observation
+                    ' "same place" starts a new station instead of one removed or shifted here.
+                    If frmEntryProtocol.maIndexStation >= wStaId Then frmEntryProtocol.maIndexStation = Nothing
                 Else
                     CType(oProtocolsCurrentListObs(frmEntryChoixProtocol.selectedProtocolId), ClsListObservations).lstStations(wStaId).WhatLst.RemoveAt(wObs)
                 End If
@@ -92,6 +98,9 @@ Public Class frmDataObsTable
                 If oObservationsList.ContainsKey(selectedPr) Then
                     If CType(oObservationsList(selectedPr), ClsListObservations).lstStations.Count > 0 Then
                         Dim odataTable As DataTable = ClsFunctions.ExportListObsToDataTable(oObservationsList, selectedPr)
+                        ' Mono keeps the selected row of the previous table; a tap in a shorter
+                        ' table then throws in the grid and ends the program.
+                        If dgGrid2.CurrentRowIndex >= 0 Then dgGrid2.UnSelect(dgGrid2.CurrentRowIndex)
                         dgGrid2.DataSource = Nothing
                         dgGrid2.DataSource = odataTable
                         dgGrid2.TableStyles.Clear()

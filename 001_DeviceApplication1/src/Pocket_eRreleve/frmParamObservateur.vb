@@ -92,6 +92,7 @@ Public Class frmParamObservateur
     Private Sub btnLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoad.Click
         Try
             OpenFileDialog1.Filter = "Fichiers texte|*.txt"                   'Filtre l'extension des fichiers
+            OpenFileDialog1.FileName = ""                                     'Vide si la boite est annulée
             OpenFileDialog1.ShowDialog()                                      'Affiche la boite de dialogue
             Dim strFilePath = OpenFileDialog1.FileName                        'Donne la chemin du fichier choisi
 
@@ -158,9 +159,8 @@ Public Class frmParamObservateur
                     obsRow(0) = ""
                     obsRow(1) = txtAjoutObs.Text
                     dtObs.Rows.Add(obsRow)
-                    'Récupère le nom de l'observateur dans la textbox et l'ajoute dans les 2 combobox
+                    'Récupère le nom de l'observateur dans la textbox et l'ajoute dans la combobox des observateurs
                     CmbObs1.Items.Add(txtAjoutObs.Text)
-                    CmbProj.Items.Add(txtAjoutObs.Text)
                     'vide la textbox
                     txtAjoutObs.Text = ""
                     MsgBox(My.Resources.Images.Resources.alertObsAdd)
@@ -307,6 +307,7 @@ Public Class frmParamObservateur
     Private Sub btnLoadProjects_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoadProjects.Click
         Try
             OpenFileDialog1.Filter = "Fichiers texte|*.txt"                   'Filtre l'extension des fichiers
+            OpenFileDialog1.FileName = ""                                     'Vide si la boite est annulée
             OpenFileDialog1.ShowDialog()                                      'Affiche la boite de dialogue
             Dim strFilePath = OpenFileDialog1.FileName                        'Donne la chemin du fichier choisi
 

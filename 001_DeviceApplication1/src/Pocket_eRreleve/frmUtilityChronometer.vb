@@ -27,6 +27,8 @@ Public Class frmUtilityChronometer
         ' The "Null" string, not Nothing, keeps the lastClicked tests in Timer_Tick false until
         ' Start or Continue is pressed.
         Me.lastClicked = "Null"
+        ' The designer starts the timer; it runs only from Start or Continue.
+        Me.Timer.Enabled = False
 
         Me.lblChrono.Text = "00:00:00"
 
@@ -209,9 +211,10 @@ Public Class frmUtilityChronometer
 
         DateAjd = Now
         ' One record: date;start time;elapsed;comment. A semicolon in the comment adds a field.
+        ' TempsEcoule equals the stopped value, and holds the running time when saved at exit.
         strData = DateAjd.ToShortDateString _
                     & ";" & heureDebut _
-                    & ";" & TempsEcouleplus.ToString _
+                    & ";" & TempsEcoule.ToString _
                     & ";" & strCom
 
         Resultat = saveChronometer(strData)
