@@ -262,8 +262,8 @@ Public Class frmEntryChoixTaxon
     End Sub
 
     Private Sub frmEntryChoixTaxon_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        ' Dialogs are sized to the screen working area, not to the form's client size.
-        Sample.Common.Instance.ClientRectangle = Screen.PrimaryScreen.WorkingArea
+        ' Dialogs are sized to the form's client area (the whole screen on the device).
+        Sample.Common.Instance.ClientRectangle = Me.ClientRectangle
 
         If loaded Then
             For Each td As TouchUI.Dialog In dialogStack
@@ -655,7 +655,7 @@ Public Class frmEntryChoixTaxon
                 frmEntryFin.dEntryStep = 2.1
                 Me.Hide()
                 frmEntryGPS.Show()
-            ElseIf frmEntryChoixTypeObs.bTypeSite = "Suivi" Then
+            ElseIf frmEntryFin.typeObs = "monitoring" Then
                 frmEntryFin.dEntryStep = 2.2
                 Me.Hide()
                 frmEntryChoixSite.Show()

@@ -180,7 +180,7 @@ Public Class frmEntryGPS
     ''' The position is refreshed whenever the form regains focus, and previous records this form as
     ''' the return target.
     ''' </summary>
-    Private Sub frmEntryGPS_GotFocus(sender As Object, e As System.EventArgs) Handles Me.GotFocus, Me.Activated
+    Private Sub frmEntryGPS_GotFocus(sender As Object, e As System.EventArgs) Handles Me.GotFocus, Me.Activated, Me.VisibleChanged
         actualiserGPS()
         previous = Me.Name
     End Sub

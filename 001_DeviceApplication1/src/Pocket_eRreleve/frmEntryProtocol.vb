@@ -37,7 +37,7 @@ Public Class frmEntryProtocol
     ''' controls are kept. They are reset to their defaults only when no collected values exist, so
     ''' values entered before going back survive.
     ''' </summary>
-    Private Sub formAffichage_load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated
+    Private Sub formAffichage_load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated, Me.VisibleChanged
         Try
             If lastSelectedPr = frmEntryChoixProtocol.selectedProtocolId Then
                 Dim lastform = Fonctions.previous
