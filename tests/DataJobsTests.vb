@@ -8,27 +8,6 @@ Imports System.Windows.Forms
 Public Class DataJobsTests
 
     ''' <summary>
-    ''' Runs a step of a screen; a message box it opens is closed and its title returned, so a
-    ''' broken job fails the test instead of waiting for a tap.
-    ''' </summary>
-    Private Shared Function Dialogs(ByVal action As Action) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If f.Modal Then seen.Add(f.Text) : f.Close()
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Stop()
-        End Try
-        Return seen
-    End Function
-
-    ''' <summary>
     ''' Otter survey: PONT1 with two observations (the second one without its remark), GUE2 with one.
     ''' </summary>
     Private Shared Function LoutreList() As ClsListObservations

@@ -22,27 +22,6 @@ Public Class EntryJobsTests
         Next
     End Sub
 
-    ''' <summary>
-    ''' Runs a step; a message box it opens is closed and its title returned, so a broken job fails
-    ''' the test instead of waiting for a tap.
-    ''' </summary>
-    Private Shared Function Dialogs(ByVal action As Action) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If f.Modal Then seen.Add(f.Text) : f.Close()
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Stop()
-        End Try
-        Return seen
-    End Function
-
     ''' <summary>Runs a step with the GPS started on a fix, as Settings → GPS → Start leaves it.</summary>
     Private Shared Sub WithFix(ByVal action As Action)
         Dim formOpen As Boolean = m_isFormGPSOpen

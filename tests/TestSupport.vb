@@ -45,6 +45,27 @@ Public Module TestSupport
         GetType(FormMain).GetMethod("FormMain_Load", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(main, {main, EventArgs.Empty})
     End Sub
 
+    ''' <summary>
+    ''' Runs a step of a screen; a message box it opens is closed and its title returned, so a
+    ''' broken job fails the test instead of waiting for a tap.
+    ''' </summary>
+    Public Function Dialogs(ByVal action As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim timer As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Windows.Forms.Form In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToList()
+                                       If f.Modal Then seen.Add(f.Text) : f.Close()
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+        End Try
+        Return seen
+    End Function
+
     ''' <summary>A control of a form by its name, as a person finds it on the screen.</summary>
     Public Function Find(Of T As Windows.Forms.Control)(ByVal form As Windows.Forms.Control, ByVal name As String) As T
         Return CType(form.Controls.Find(name, True)(0), T)
