@@ -128,4 +128,19 @@ Public Class SettingsUtilityTests
         Assert.Equal({"Date;heure debut;temps ecoulé;commentaire", "15/12/2026;10:00:00;00:01:30;Mare 3", "15/12/2026;10:05:00;00:00:45;"}, File.ReadAllLines(folder & "chronometer.txt"))
     End Sub
 
+    <Fact>
+    Public Sub TheMapProgramInstalledAsTheReadmeSaysIsStartedFromUtilities()
+        Const map As String = "/Program Files/OpenMobileMaps/OpenMobileMaps.exe"
+        Directory.CreateDirectory(Path.GetDirectoryName(map))
+        Dim source As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "OpenMobileMaps.cs")
+        Process.Start("mcs", String.Format("-target:winexe -r:System.Windows.Forms -r:System.Drawing ""-out:{0}"" ""{1}""", map, source)).WaitForExit()
+        Dim before As Integer() = Process.GetProcesses().Select(Function(p) p.Id).ToArray()
+
+        Assert.Empty(Dialogs(Sub() Click(DefaultForm(Of frmUtilityChoix)(), "PctCarte_Click", Nothing)))
+
+        Dim started As Process() = Process.GetProcesses().Where(Function(p) Not before.Contains(p.Id) AndAlso File.ReadAllText("/proc/" & p.Id & "/cmdline").Contains("OpenMobileMaps.exe")).ToArray()
+        Assert.Single(started)
+        started(0).Kill()
+    End Sub
+
 End Class
