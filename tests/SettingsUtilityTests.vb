@@ -11,6 +11,14 @@ Public Class SettingsUtilityTests
         form.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, {control, EventArgs.Empty})
     End Sub
 
+    Private Shared Function CommandLine(ByVal p As Process) As String
+        Try
+            Return File.ReadAllText("/proc/" & p.Id & "/cmdline")
+        Catch ex As IOException
+            Return ""
+        End Try
+    End Function
+
     Private Shared Function TrackPoint(ByVal lat As String, ByVal time As String) As String
         Return vbLf & "<trkpt lat=""" & lat & """  lon=""5.7321"" > <ele>215.5</ele> <time>" & time & "</time> </trkpt>"
     End Function
@@ -138,7 +146,13 @@ Public Class SettingsUtilityTests
 
         Assert.Empty(Dialogs(Sub() Click(DefaultForm(Of frmUtilityChoix)(), "PctCarte_Click", Nothing)))
 
-        Dim started As Process() = Process.GetProcesses().Where(Function(p) Not before.Contains(p.Id) AndAlso File.ReadAllText("/proc/" & p.Id & "/cmdline").Contains("OpenMobileMaps.exe")).ToArray()
+        ' The child shows its own command line once it has left the fork.
+        Dim started As Process() = {}
+        Dim limit As DateTime = Now.AddSeconds(10)
+        While started.Length = 0 AndAlso Now < limit
+            Threading.Thread.Sleep(100)
+            started = Process.GetProcesses().Where(Function(p) Not before.Contains(p.Id) AndAlso CommandLine(p).Contains("OpenMobileMaps.exe")).ToArray()
+        End While
         Assert.Single(started)
         started(0).Kill()
     End Sub
