@@ -527,14 +527,7 @@ Public Class ClsObservation
     ''' </summary>
     Public Function ExportObsToXML(ByRef writer As XmlWriter, ByVal isMultiSpecies As Boolean) As XmlWriter
         writer.WriteStartElement("WHAT")
-        If isMultiSpecies Then
-            writer.WriteStartElement("TAXON")
-            writer.WriteElementString("TAXON_ID", m_WhatTaxonId.ToString)
-            writer.WriteElementString("TAXON_NAME", m_WhatTaxonName)
-            writer.WriteElementString("QUALITY", m_Quality)
-            writer.WriteElementString("PHOTO", m_Photo)
-            writer.WriteEndElement() 'TAXON
-        End If
+        If isMultiSpecies Then WriteTaxon(writer)
         writer.WriteStartElement("OBSERVATIONS")
         For Each oField As clsProtocolFieldValue In m_fieldsList
             writer.WriteStartElement("OBSERVATION")
@@ -558,14 +551,7 @@ Public Class ClsObservation
         writer.WriteStartElement("WHAT")
 
         '<TAXON>
-        writer.WriteStartElement("TAXON")
-        ' An empty TAXON_ID means no taxon id; Nullable.ToString gives an empty string when there
-        ' is no value.
-        writer.WriteElementString("TAXON_ID", m_WhatTaxonId.ToString)
-        writer.WriteElementString("TAXON_NAME", m_WhatTaxonName)
-        writer.WriteElementString("QUALITY", m_Quality)
-        writer.WriteElementString("PHOTO", m_Photo)
-        writer.WriteEndElement() 'TAXON
+        WriteTaxon(writer)
 
         'observations
         writer.WriteStartElement("OBSERVATIONS")
@@ -598,6 +584,17 @@ Public Class ClsObservation
 #Region " Constructeurs "
 
     Public Sub New()
+    End Sub
+
+    Private Sub WriteTaxon(ByVal writer As XmlWriter)
+        writer.WriteStartElement("TAXON")
+        ' An empty TAXON_ID means no taxon id; Nullable.ToString gives an empty string when there
+        ' is no value.
+        writer.WriteElementString("TAXON_ID", m_WhatTaxonId.ToString)
+        writer.WriteElementString("TAXON_NAME", m_WhatTaxonName)
+        writer.WriteElementString("QUALITY", m_Quality)
+        writer.WriteElementString("PHOTO", m_Photo)
+        writer.WriteEndElement() 'TAXON
     End Sub
 
     Public Sub New(ByVal fieldsValues As List(Of clsProtocolFieldValue))
