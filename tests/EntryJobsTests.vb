@@ -7,11 +7,6 @@ Imports System.Windows.Forms
 ''' </summary>
 Public Class EntryJobsTests
 
-    ''' <summary>A tap on a control (the screens' arrows are picture boxes).</summary>
-    Private Shared Sub Tap(ByVal ctl As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ctl, {EventArgs.Empty})
-    End Sub
-
     ''' <summary>A tap on a row of the taxon screen's touch list.</summary>
     Private Shared Sub TapRow(ByVal taxa As frmEntryChoixTaxon, ByVal row As Integer)
         Dim screen As Sample.Common = Sample.Common.Instance
@@ -65,7 +60,7 @@ Public Class EntryJobsTests
     ''' answers only on the thread that made it) and starts from a fresh screen.
     ''' </summary>
     Private Shared Sub CloseEntryScreens()
-        Dim forms As Object = GetType(FormMain).Assembly.GetType("My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
+        Dim forms As Object = MyForms()
         For Each name As String In {"frmEntryChoixProtocol", "frmEntryChoixTypeObs", "frmEntryGPS", "frmEntryChoixSite", "frmParamNewSite", "frmEntryChoixTaxon", "frmEntryProtocol", "frmEntryFin", "frmEntryPhotoGeoref"}
             forms.GetType().GetProperty(name).SetValue(forms, Nothing)
         Next

@@ -1,15 +1,8 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' J8 observers and projects, J10 track, J13 chronometer and J15 exit: what the settings and
 ''' utilities screens keep, and the files written at exit and read back at the next start.
 ''' </summary>
 Public Class SettingsUtilityTests
-
-    ''' <summary>A tap on a control, through the form's own handler.</summary>
-    Private Shared Sub Click(ByVal form As Object, ByVal handler As String, ByVal control As Object)
-        form.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, {control, EventArgs.Empty})
-    End Sub
 
     Private Shared Function CommandLine(ByVal p As Process) As String
         Try
@@ -100,9 +93,9 @@ Public Class SettingsUtilityTests
         Dim gps As frmParamGPS = DefaultForm(Of frmParamGPS)()
         gps.blGpsON = True
         Try
-            Click(tracks, "BtnStopSaveTrack_Click", tracks.BtnStopSaveTrack)
+            Tap(tracks.BtnStopSaveTrack)
             Assert.Equal("true", tracks.Txt_TrackStatus.Text)
-            Click(tracks, "BtnStopSaveTrack_Click", tracks.BtnStopSaveTrack)
+            Tap(tracks.BtnStopSaveTrack)
             Assert.Equal("false", tracks.Txt_TrackStatus.Text)
         Finally
             gps.blGpsON = False
@@ -116,10 +109,10 @@ Public Class SettingsUtilityTests
         Try
             Assert.False(chrono.Timer.Enabled)
             Assert.False(DefaultForm(Of FormMain)().chronoFonctionnel)
-            Click(chrono, "PctStart_Click", chrono.PctStart)
+            Tap(chrono.PctStart)
             Assert.True(chrono.Timer.Enabled)
             Assert.True(DefaultForm(Of FormMain)().chronoFonctionnel)
-            Click(chrono, "PctStop_Click", chrono.PctStop)
+            Tap(chrono.PctStop)
             Assert.False(chrono.Timer.Enabled)
             Assert.False(DefaultForm(Of FormMain)().chronoFonctionnel)
         Finally
@@ -144,7 +137,7 @@ Public Class SettingsUtilityTests
         Process.Start("mcs", String.Format("-target:winexe -r:System.Windows.Forms -r:System.Drawing ""-out:{0}"" ""{1}""", map, source)).WaitForExit()
         Dim before As Integer() = Process.GetProcesses().Select(Function(p) p.Id).ToArray()
 
-        Assert.Empty(Dialogs(Sub() Click(DefaultForm(Of frmUtilityChoix)(), "PctCarte_Click", Nothing)))
+        Assert.Empty(Dialogs(Sub() Tap(DefaultForm(Of frmUtilityChoix)().PctCarte)))
 
         ' The child shows its own command line once it has left the fork.
         Dim started As Process() = {}

@@ -15,9 +15,13 @@ Public Module TestSupport
     ''' The default instance the program reaches as FormName (My.Forms.FormName of App.exe).
     ''' </summary>
     Public Function DefaultForm(Of T)() As T
-        Dim myProject As Type = GetType(FormMain).Assembly.GetType("My.MyProject")
-        Dim forms As Object = myProject.GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
+        Dim forms As Object = MyForms()
         Return CType(forms.GetType().GetProperty(GetType(T).Name).GetValue(forms), T)
+    End Function
+
+    ''' <summary>My.Forms of App.exe, which holds the default instances.</summary>
+    Public Function MyForms() As Object
+        Return GetType(FormMain).Assembly.GetType("My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
     End Function
 
     ''' <summary>
@@ -65,6 +69,11 @@ Public Module TestSupport
         End Try
         Return seen
     End Function
+
+    ''' <summary>A tap on a control (the screens' buttons are often picture boxes).</summary>
+    Public Sub Tap(ByVal ctl As Windows.Forms.Control)
+        GetType(Windows.Forms.Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ctl, {EventArgs.Empty})
+    End Sub
 
     ''' <summary>A control of a form by its name, as a person finds it on the screen.</summary>
     Public Function Find(Of T As Windows.Forms.Control)(ByVal form As Windows.Forms.Control, ByVal name As String) As T
