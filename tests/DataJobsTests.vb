@@ -121,9 +121,15 @@ Public Class DataJobsTests
             Assert.False(table.BtnDeleteOneObs.Enabled)
             Assert.Equal("Bas", CType(table.dgGrid2.DataSource, DataTable).Rows.Cast(Of DataRow).Single()("Niveau_d_eau"))
         Finally
-            DefaultForm(Of FormMain)().obervationsType = "current"
-            table.Hide()
+            ' Leaving by the menu ends the earlier day: exit saves today's observations.
+            Tap(table.btnMenu)
         End Try
+        oCurrentListImg = New Pocket_eRreleve.ClsListImageProperties()
+        DefaultForm(Of FormMain)().BackUpFinal()
+        Assert.Contains("PONT1", File.ReadAllText(folder & "RecupObs_Loutre_" & Now.ToString("yyMMdd") & ".nsml"))
+        ' So does a cancelled choice of the earlier day's file.
+        Assert.Contains("Pocket eRelevé", Dialogs(Sub() Tap(DefaultForm(Of frmDataChoix)().PtcOldDataObs)))
+        Assert.Equal("current", DefaultForm(Of FormMain)().obervationsType)
         Dim protocol As clsProtocol = DefaultForm(Of frmEntryChoixProtocol)().olistProtocoles.Protocols("Mares")
         Assert.Equal("3;Mare de la Croix;45,2104;5,7321;15/12/2026;10:30:00;Alice;1;Rana temporaria;;12;Bas;1;Non;berge",
                           protocol.exports.Single().template.exportAsString(oProtocolsOldListObs("Mares"), protocol.multiSpecies).Split({vbCrLf}, StringSplitOptions.None)(1))

@@ -98,6 +98,12 @@ Public Class EntryJobsTests
             Tap(fin.btnRetour)
             Assert.Equal("Catiche", Values(Stations("Loutre").Single().WhatLst.Single())(2))
             Assert.True(entry.Visible)
+            ' A new place after an observation starts with an empty waypoint box.
+            Assert.Empty(Dialogs(Sub() WithFix(Sub()
+                                                   Tap(entry.BtnSuivant)
+                                                   Tap(fin.btnNvLieu)
+                                               End Sub)))
+            Assert.Equal("", DefaultForm(Of frmEntryGPS)().txt_wptName.Text)
         Finally
             CloseEntryScreens()
         End Try
@@ -140,11 +146,17 @@ Public Class EntryJobsTests
                                      StartEntry("Faune")
                                      WithFix(Sub() Tap(DefaultForm(Of frmEntryGPS)().btnSuivant))
                                      Assert.Equal({"TOUS", "Oiseaux", "Mammifères", "Amphibiens", "Reptiles"}, TaxonsList)
+                                     TapRow(taxa, 0)
+                                     Assert.Equal({"Aigle royal", "Alouette des champs", "Alyte accoucheur"}, TaxonsList)
+                                     Tap(taxa.BtnClass)
                                      taxa.lstAlfaA.SelectedItem = " M"
                                      Tap(taxa.BtnStart)
                                      TapRow(taxa, 0)
                                      Assert.Equal({"Blaireau européen", "Chevreuil européen", "Hérisson d'Europe", "Renard roux"}, TaxonsList)
-                                     TapRow(taxa, 3)
+                                     taxa.txtNom1.Text = "R"
+                                     Tap(taxa.BtnStart)
+                                     Assert.Equal({"Renard roux"}, TaxonsList)
+                                     TapRow(taxa, 0)
                                      Tap(taxa.btnSuivant)
                                      Dim group As CtlField2Lists2 = Field(Of CtlField2Lists2)("ls2ProtValeurVar1")
                                      group.CmbValue1.SelectedItem = "Femelle"

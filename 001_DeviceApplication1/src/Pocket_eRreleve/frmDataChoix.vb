@@ -66,7 +66,6 @@ Public Class frmDataChoix
     Private Sub PtcOldDataObs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PtcOldDataObs.Click
         Try
 
-            FormMain.obervationsType = "old"
             Dim sOutputPathName As Object
             OpenFileDialog1.InitialDirectory = FormMain.NSDossier
             OpenFileDialog1.Filter = "Fichiers nsml|RecupObs_*.nsml"
@@ -99,10 +98,14 @@ Public Class frmDataChoix
                 Dim oclsListObserv As New ClsListObservations(sOutputPathName)
                 oProtocolsOldListObs.Add(filename, oclsListObserv)
                 ' This screen stays visible when the grid cannot be initialised.
+                ' The earlier-day mode lasts only while its table is shown.
+                FormMain.obervationsType = "old"
                 Dim bInitOK As Boolean = frmDataObsTable.initDataGrid(oProtocolsOldListObs, filename)
                 If bInitOK Then
                     frmDataObsTable.Show()
                     Me.Hide()
+                Else
+                    FormMain.obervationsType = "current"
                 End If
                 Cursor.Current = Cursors.Default
             Else

@@ -164,6 +164,7 @@ Public Class frmDataObsExport
         Pocket_eRreleve.frmDataObsTable.Show()
     End Sub
     Private Sub btnMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMenu.Click
+        FormMain.obervationsType = "current"
         Me.Hide()
         Pocket_eRreleve.FormMain.Show()
     End Sub

@@ -24,6 +24,8 @@ Public Class frmDataObsTable
     End Sub
 
     Private Sub btnMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMenu.Click
+        ' Leaving by the menu also leaves the earlier-observations mode, as Back does.
+        FormMain.obervationsType = "current"
         Me.Hide()
         FormMain.Show()
     End Sub

@@ -209,7 +209,7 @@ Public Class frmEntryChoixTaxon
                     Try
                         openConnection()
 
-                        Dim SQL_New1 As String = "SELECT TOP * FROM Taxons WHERE Letter_Id = 65 "
+                        Dim SQL_New1 As String = "SELECT * FROM Taxons WHERE Letter_Id = 65 "
                         requeteSelectScrollList(SQL_New1, "Display_name", "all")
                     Catch ex As Exception
                         MsgBox("Impossible d'ouvrir la connexion !", MsgBoxStyle.Exclamation)
@@ -543,7 +543,7 @@ Public Class frmEntryChoixTaxon
                         clause = "SELECT * FROM Level1 WHERE Level1_label ='" & Replace(Me.str_groupName, "'", "''") & "'"
                         idgrp = requeteSelectID(clause, "Level1_id")
 
-                        clause = "SELECT TOP * FROM Taxons WHERE Level1_id =" & idgrp & " AND (UPPER(Display_name) LIKE '" & Replace(str, "'", "''") & "%')"
+                        clause = "SELECT * FROM Taxons WHERE Level1_id =" & idgrp & " AND (UPPER(Display_name) LIKE '" & Replace(str, "'", "''") & "%')"
                         openConnection()
                         requeteSelectScrollList(clause, "Display_name", "all")
                 End Select

@@ -183,7 +183,7 @@ Public Class frmEntryFin
         End Set
     End Property
 
-    Private Sub frmEntryFin_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus, Me.Activated
+    Private Sub frmEntryFin_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus, Me.Activated, Me.VisibleChanged
         previous = Me.Name
         ' For prospection, clearing the waypoint name makes the next GPS entry start with an empty
         ' field.
