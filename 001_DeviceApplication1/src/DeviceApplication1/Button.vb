@@ -48,13 +48,19 @@ Public Class Button
 
     Protected Overloads Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         If Me.bPressed Then
-            e.Graphics.FillRectangle( _
-            New SolidBrush(SystemColors.ControlDark), Me.ClientRectangle)
+            Using DarkBrush As New SolidBrush(SystemColors.ControlDark)
+                e.Graphics.FillRectangle( _
+                DarkBrush, Me.ClientRectangle)
+            End Using
             ' DrawRectangle covers width + 1 pixels. Subtracting 1 keeps the right and bottom
             ' edges inside the client area.
-            e.Graphics.DrawRectangle(New Pen(SystemColors.ControlLight), 0, 0, Me.ClientSize.Width - 1, Me.ClientSize.Height - 1)
+            Using BorderPen As New Pen(SystemColors.ControlLight)
+                e.Graphics.DrawRectangle(BorderPen, 0, 0, Me.ClientSize.Width - 1, Me.ClientSize.Height - 1)
+            End Using
         Else
-            e.Graphics.DrawRectangle(New Pen(SystemColors.ControlLight), 0, 0, Me.ClientSize.Width - 1, Me.ClientSize.Height - 1)
+            Using BorderPen As New Pen(SystemColors.ControlLight)
+                e.Graphics.DrawRectangle(BorderPen, 0, 0, Me.ClientSize.Width - 1, Me.ClientSize.Height - 1)
+            End Using
         End If
         If Not Me.m_Image Is Nothing Then
             Dim TransparentAttrbiutes As New Imaging.ImageAttributes
@@ -64,8 +70,8 @@ Public Class Button
             ' offset (12, 16).
             e.Graphics.DrawImage(Me.m_Image, New Rectangle(( _
             Me.ClientSize.Width - Me.m_Image.Width) / 2, ( _
-            Me.ClientSize.Height - Me.m_Image.Height) / 2, Me.Size.width, Me.Size.height), _
-            0, 0, Me.Size.Width, Me.Size.Height, GraphicsUnit.Pixel, TransparentAttrbiutes)
+            Me.ClientSize.Height - Me.m_Image.Height) / 2, Me.m_Image.Width, Me.m_Image.Height), _
+            0, 0, Me.m_Image.Width, Me.m_Image.Height, GraphicsUnit.Pixel, TransparentAttrbiutes)
         Else
             ' Without an image the caption tells the buttons apart.
             TextRenderer.DrawText(e.Graphics, Me.Text, Me.Font, Me.ClientRectangle, Me.ForeColor)
