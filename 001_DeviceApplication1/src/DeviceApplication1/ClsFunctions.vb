@@ -54,12 +54,12 @@ Module ClsFunctions
                 Dim un_row As DataRow = lstTable.NewRow
                 un_row.Item(0) = un_img.imgUrl
                 un_row.Item(1) = un_img.Whendate
-                un_row.Item(2) = un_img.WhereLat
-                un_row.Item(3) = un_img.WhereLon
+                un_row.Item(2) = un_img.WhereLon
+                un_row.Item(3) = un_img.WhereLat
                 un_row.Item(4) = un_img.WhereAlt
                 un_row.Item(5) = un_img.WhereAccuracy
-                un_row.Item(6) = un_img.WhereName
-                un_row.Item(7) = un_img.WhereComments
+                un_row.Item(6) = un_img.WhereComments
+                un_row.Item(7) = un_img.WhereName
                 lstTable.Rows.Add(un_row)
             Next
             Return lstTable
@@ -144,8 +144,7 @@ Module ClsFunctions
 
             Dim writer As XmlWriter = XmlWriter.Create(sw, settings)
             writer.WriteProcessingInstruction("xml", "version=""1.0"" encoding=""utf-8"" standalone=""no"" ")
-            writer.WriteStartElement("kml")
-            writer.WriteElementString("xmlns", "http://www.opengis.net/kml/2.2")
+            writer.WriteStartElement("kml", "http://www.opengis.net/kml/2.2")
             writer.WriteStartElement("Document")
 
             Dim myNoeuds As XmlNodeList = xmld.SelectNodes("/RELEVES/RELEVE")
@@ -179,7 +178,7 @@ Module ClsFunctions
                 writer.WriteEndElement()
                 writer.WriteStartElement("Point")
                 ' KML puts longitude before latitude.
-                writer.WriteElementString("coordinates", Noeud.SelectNodes("./WHERE/LONGITUDE").Item(0).InnerText + "," + Noeud.SelectNodes("./WHERE/LATITUDE").Item(0).InnerText + ",," + Noeud.SelectNodes("./WHERE/ELEVATION").Item(0).InnerText)
+                writer.WriteElementString("coordinates", Noeud.SelectNodes("./WHERE/LONGITUDE").Item(0).InnerText + "," + Noeud.SelectNodes("./WHERE/LATITUDE").Item(0).InnerText + "," + Noeud.SelectNodes("./WHERE/ELEVATION").Item(0).InnerText)
 
                 writer.WriteEndElement()
                 writer.WriteEndElement()
@@ -440,6 +439,7 @@ Module ClsFunctions
 
 
         Catch ex As Exception
+            If boiteCamera IsNot Nothing Then boiteCamera.Dispose()
             MsgBox(My.Resources.Images.Resources.pictureErrorDevice, MsgBoxStyle.Critical, "Pocket eReleve")
             PrendrePhoto = "Null"
         End Try
@@ -506,6 +506,7 @@ Module ClsFunctions
             PrendrePhotoGeoref = nomphoto
 
         Catch ex As Exception
+            If boiteCamera IsNot Nothing Then boiteCamera.Dispose()
             MsgBox(My.Resources.Images.Resources.pictureErrorDevice, MsgBoxStyle.Critical, "Pocket eReleve")
             PrendrePhotoGeoref = "Null"
         End Try
