@@ -212,12 +212,12 @@ Public Class ClsProtocole
             ' called. The export writes Name as its only attribute.
             strProtName = nodeVal.Attributes.Item(0).Value
 
-            nodeField1_Type = elemRoot.SelectSingleNode("PROTOCOLE/FIELD1_TYPE")
-            nodeField2_Type = elemRoot.SelectSingleNode("PROTOCOLE/FIELD2_TYPE")
+            nodeField1_Type = nodeVal.SelectSingleNode("FIELD1_TYPE")
+            nodeField2_Type = nodeVal.SelectSingleNode("FIELD2_TYPE")
 
             If (nodeField1_Type.InnerText = "liste" Or nodeField2_Type.InnerText = "liste") Then
 
-                nodeField1_Type = elemRoot.SelectSingleNode("PROTOCOLE/LIST")
+                nodeField1_Type = nodeVal.SelectSingleNode("LIST")
                 liststrItems = nodeField1_Type.ChildNodes
                 ' Both values are Int16: the item count and the length of the longest item.
                 nbVal = CType(liststrItems.Count, Int16)
