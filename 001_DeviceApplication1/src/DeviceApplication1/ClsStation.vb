@@ -149,7 +149,7 @@ Public Class ClsStation
     ''' <summary>
     ''' Rebuilds a station from RELEVE XML. The paths are absolute, so the root must be RELEVE. A
     ''' missing NAME, SITE_NAME, COMMENTS, FIELDWORKER name or WHO element makes Item(0) Nothing and
-    ''' the load fails. NB must hold integer text.
+    ''' the load fails. NB must hold integer text or be empty.
     ''' </summary>
     Public Sub New(ByVal sXmlObservation As String)
         Try
@@ -162,7 +162,17 @@ Public Class ClsStation
             xmlSavedObs.Load(xmlSavedObsLoader)
 
             ' The "s" text written by formatDate converts back with CDate.
-            Me.InitWhen(ddate:=CDate(xmlSavedObs.SelectNodes("/RELEVE/WHEN/DATE").Item(0).InnerText))
+            Dim sWhenDate As String = xmlSavedObs.SelectNodes("/RELEVE/WHEN/DATE").Item(0).InnerText
+            If sWhenDate = "" Then
+                Me.InitWhen(ddate:=Nothing)
+            Else
+                Me.InitWhen(ddate:=CDate(sWhenDate))
+            End If
+            Dim sFwNb As String = xmlSavedObs.SelectNodes("/RELEVE/WHO").Item(0).Attributes.GetNamedItem("NB").Value
+            Dim iFwNbRead As Nullable(Of Int32)
+            If sFwNb <> "" Then
+                iFwNbRead = CType(sFwNb, Int32)
+            End If
             Me.InitWhere(sWptName:=xmlSavedObs.SelectNodes("/RELEVE/WHERE/NAME").Item(0).InnerText, _
                                 dlon:=ClsFunctions.GetNodeTypeDouble(xmlSavedObs, "/RELEVE/WHERE/LONGITUDE"), _
                                 dlat:=ClsFunctions.GetNodeTypeDouble(xmlSavedObs, "/RELEVE/WHERE/LATITUDE"), _
@@ -176,7 +186,7 @@ Public Class ClsStation
                        sFw1:=xmlSavedObs.SelectNodes("/RELEVE/WHO/FIELDWORKER1_NAME").Item(0).InnerText, _
                        iFw2Id:=ClsFunctions.GetNodeTypeInteger(xmlSavedObs, "/RELEVE/WHO/FIELDWORKER2_ID"), _
                        sFw2:=xmlSavedObs.SelectNodes("/RELEVE/WHO/FIELDWORKER2_NAME").Item(0).InnerText, _
-                       iFwNb:=CType(xmlSavedObs.SelectNodes("/RELEVE/WHO").Item(0).Attributes.GetNamedItem("NB").Value, Int32))
+                       iFwNb:=iFwNbRead)
 
             aObsNodeList = xmlSavedObs.SelectNodes("/RELEVE/WHAT")
             For Each aObsDataNode In aObsNodeList
