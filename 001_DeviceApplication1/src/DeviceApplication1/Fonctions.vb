@@ -140,9 +140,9 @@ Module Fonctions
                     line = sr.ReadLine()
                     If line IsNot Nothing Then
                         If ctlDataSource.GetType.ToString = "System.Windows.Forms.TextBox" Then
-                            ' Each line overwrites the text, so a TextBox ends up holding only the
-                            ' last line.
-                            ctlDataSource.Text = line.ToString()
+                            ' Lines are appended to the text, separated by CRLF.
+                            If i > 0 Then ctlDataSource.Text = ctlDataSource.Text & ControlChars.CrLf
+                            ctlDataSource.Text = ctlDataSource.Text & line.ToString()
                         ElseIf ctlDataSource.GetType.ToString = "System.Windows.Forms.ListBox" Then
                             DirectCast(ctlDataSource, ListBox).Items.Add(line.ToString())
                         ElseIf ctlDataSource.GetType.ToString = "System.Windows.Forms.ListView" Then
@@ -327,7 +327,6 @@ Module Fonctions
                 Next
 
                 objWriter.Close()
-                dt.Rows.Add(LineDt)
 
             Catch ex As Exception
                 objWriter.Close()
@@ -376,6 +375,7 @@ Module Fonctions
 
             Catch ex As Exception
                 objWriter.Close()
+                Throw New Exception(ex.Message)
             End Try
 
         Catch vEx As Exception
@@ -459,6 +459,7 @@ Module Fonctions
                     If Not objWriter Is Nothing Then
                         objWriter.Close()
                     End If
+                    Throw New Exception(ex.Message)
                 End Try
             End If
 
@@ -488,7 +489,7 @@ Module Fonctions
 
             ' A given name is written directly, with no dialog.
             If strFileName <> "" Then
-                SaveString(strFileName, strData)
+                Return SaveString(strFileName, strData)
             Else
                 mySaveFileDialog.Filter = strFilter
                 If (mySaveFileDialog.ShowDialog() = DialogResult.OK) Then
@@ -666,12 +667,12 @@ Module Fonctions
                     x.Load(strDirectoryName & "TrackGPS_" & strDataEnreg & ".gpx")
                     Dim listElements As XmlNodeList = x.SelectNodes("/gpx/trk/trkseg")
                     For Each objnode As XmlNode In listElements
-                        ' Points already in today's file are kept. If the file cannot be read they
-                        ' are dropped without notice and only the current track is saved.
+                        ' Points already in today's file are kept. If the file cannot be read the
+                        ' error is reported and nothing is written.
                         ligne = ligne & objnode.InnerXml
                     Next
                 Catch ex As Exception
-
+                    Throw New Exception(ex.Message)
                 End Try
             End If
 
@@ -722,10 +723,10 @@ Module Fonctions
 
             Try
                 SaveString(strDirectoryName & "Geo_Picture-du_" & strDataEnreg & ".xml", oListImg.ExportListObsTOXML)
+                MsgBox("Picture metatdata saved. File : " & strDirectoryName & "Geo_Picture-du_" & strDataEnreg & ".xml", MsgBoxStyle.ApplicationModal + MsgBoxStyle.Information, "Pocket eRelevé")
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.ApplicationModal + MsgBoxStyle.Exclamation, "Pocket eRelevé")
             End Try
-            MsgBox("Picture metatdata saved. File : " & strDirectoryName & "Geo_Picture-du_" & strDataEnreg & ".xml", MsgBoxStyle.ApplicationModal + MsgBoxStyle.Information, "Pocket eRelevé")
         End If
     End Sub
 
