@@ -113,9 +113,9 @@ Public Class LecteurGPS
         wBuffer = wBuffer.Substring(iPosCRLF + ControlChars.CrLf.Length)
 
         If TesterTrame(wTrame) Then
-          ' DataReceived runs on a worker thread, so list updates go through Invoke to the UI
+          ' DataReceived runs on a worker thread, so list updates go through BeginInvoke to the UI
           ' thread.
-          Me.Invoke(pAjouterTrame, wTrame)
+          Me.BeginInvoke(pAjouterTrame, wTrame)
           If wTrame.Substring(0, 7) = "$GPGGA," Then
             DecoderTrameGPGGA(wTrame)
           End If
@@ -152,7 +152,7 @@ Public Class LecteurGPS
     wDop = Replace(wDop, ".", ",")
 
     ' DOP 1 gives 100, DOP 5 gives 90.
-    ProgressBar.Value = 100 - 2 * CInt(wDop)
+    ProgressBar.Value = Math.Max(ProgressBar.Minimum, Math.Min(ProgressBar.Maximum, 100 - 2 * CInt(wDop)))
 
     lblSécurité.Text = "Réception de données"
     lblSécurité.BackColor = Color.LightGray
@@ -162,7 +162,7 @@ Public Class LecteurGPS
       lblSécurité.Visible = Not lblSécurité.Visible
     End If
 
-    If wDop < "50,0" Then
+    If CDbl(wDop) < 50 Then
       wLatitude = Replace(wLatitude, ",", ".")
       wLongitude = Replace(wLongitude, ",", ".")
       wAltitude = Replace(wAltitude, ",", ".")
@@ -194,18 +194,18 @@ Public Class LecteurGPS
       If wTabInfos(2) <> "" And wTabInfos(4) <> "" Then
         'Décodage de la latitude et de la longitude
 
-        If wTabInfos(2).Substring(0, 0) = "-" Then
-          wLatitude = "-" & CDbl(wTabInfos(2).Substring(1, 2)) + CDbl(wTabInfos(2).Substring(3, 7)) / 60
+        If wTabInfos(3) = "S" Then
+          wLatitude = "-" & CDbl(wTabInfos(2).Substring(0, 2)) + CDbl(wTabInfos(2).Substring(2)) / 60
         Else
           ' Converts ddmm,mmmm to degrees: "4807,0380" gives 48 + 7.038 / 60 = 48.1173.
-          wLatitude = CDbl(wTabInfos(2).Substring(0, 2)) + CDbl(wTabInfos(2).Substring(2, 7)) / 60
+          wLatitude = CDbl(wTabInfos(2).Substring(0, 2)) + CDbl(wTabInfos(2).Substring(2)) / 60
         End If
 
-        If wTabInfos(4).Substring(0, 0) = "-" Then
-          wLongitude = "-" & CDbl(wTabInfos(4).Substring(1, 3)) + CDbl(wTabInfos(4).Substring(4, 7)) / 60
+        If wTabInfos(5) = "W" Then
+          wLongitude = "-" & CDbl(wTabInfos(4).Substring(0, 3)) + CDbl(wTabInfos(4).Substring(3)) / 60
         Else
           ' Longitude has three degree digits: "01131,0000" gives 11 + 31 / 60 = 11.5167.
-          wLongitude = CDbl(wTabInfos(4).Substring(0, 3)) + CDbl(wTabInfos(4).Substring(3, 7)) / 60
+          wLongitude = CDbl(wTabInfos(4).Substring(0, 3)) + CDbl(wTabInfos(4).Substring(3)) / 60
         End If
 
       End If
@@ -216,7 +216,7 @@ Public Class LecteurGPS
       wDop = Replace(wTabInfos(9), ".", ",")
     End If
 
-    Me.Invoke(pAfficherGPGGA, wLatitude, wLongitude, wAltitude, wDop)
+    Me.BeginInvoke(pAfficherGPGGA, wLatitude, wLongitude, wAltitude, wDop)
   End Sub
   Private Sub btnMenu3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMenu3.Click
     ' Remembers the chosen port in the hidden list before leaving.
