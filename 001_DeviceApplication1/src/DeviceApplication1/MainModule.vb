@@ -25,9 +25,9 @@ Module MainModule
             'Chargement du Form splash
             Dim frmFond As New FormSplash
             frmFond.Show()
-            Dim dTimeStart As TimeSpan = Now.TimeOfDay
+            Dim dTimeStart As DateTime = Now
             'Afficher pendant 3 secondes
-            While Now.TimeOfDay.Subtract(dTimeStart).Seconds < 3
+            While Now.Subtract(dTimeStart).TotalSeconds < 3
                 ' Pumping messages keeps the splash painted during the three-second wait.
                 System.Windows.Forms.Application.DoEvents()
             End While
