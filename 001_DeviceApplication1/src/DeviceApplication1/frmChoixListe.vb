@@ -31,7 +31,7 @@ Public Class frmChoixListe
             lstSite.Items.Add(txtAjouEsp.Text)
         End If
 
-        txtAjouEsp.Text = " "
+        txtAjouEsp.Text = ""
 
     End Sub
 
@@ -44,18 +44,17 @@ Public Class frmChoixListe
     End Sub
 
     Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
-        OpenFileDialog1.ShowDialog()
-        ' FileName is copied whether or not the dialog was confirmed.
-        txtFilename.Text = OpenFileDialog1.FileName
+        If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            txtFilename.Text = OpenFileDialog1.FileName
+        End If
     End Sub
 
     Private Sub btnLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoad.Click
         If txtFilename.Text <> "" Then
             Try
-                ' The list is cleared before the file is opened, so a read failure leaves it
-                ' empty. The error only goes to the console.
-                lstSite.Items.Clear()
+                ' The list is cleared only once the file has been opened.
                 Using SR As StreamReader = New StreamReader(txtFilename.Text)
+                    lstSite.Items.Clear()
                     Dim reader As String
                     'read file lines until end of file (null)
                     Do
@@ -70,6 +69,7 @@ Public Class frmChoixListe
                 'let user know what went wrong.
                 Console.WriteLine("The file could not be read:")
                 Console.WriteLine(ex.Message)
+                MsgBox("The file could not be read:" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Pocket eRelevé")
             End Try
 
         End If
