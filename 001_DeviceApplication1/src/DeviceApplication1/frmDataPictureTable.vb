@@ -54,7 +54,9 @@ Public Class frmDataPictureTable
             NomImg = (dgGrid2.Item(NumLigne, 0)).ToString
             IMG = New Bitmap(geoPictureDossier & NomImg)
             ' The image is set before Show so that it appears on first display.
+            Dim OldImg As Image = frmDataPictureShow.ImgGeo.Image
             frmDataPictureShow.ImgGeo.Image = IMG
+            If OldImg IsNot Nothing AndAlso OldImg IsNot IMG Then OldImg.Dispose()
             frmDataPictureShow.Show()
             Me.Hide()
         Catch ex As Exception
