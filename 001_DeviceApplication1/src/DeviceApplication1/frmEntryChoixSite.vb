@@ -23,6 +23,7 @@ Public Class frmEntryChoixSite
                 CtlLightGPSTrack.Enabled = True
 
 
+                intLastIndexOfSelectedItems = 0
                 txtNom1.Text = ""
                 Try
                     ' A row with fewer subitems raises ArgumentOutOfRangeException, and that field
@@ -47,10 +48,9 @@ Public Class frmEntryChoixSite
                 End Try
                 Try
                     If Me.lstViewSite.Items(intSiteSelect).SubItems(2).Text <> "" Then
-                        ' CDbl parses with the device's current culture; the dot is swapped for a
-                        ' comma so coordinates written with a dot still parse where the comma is
-                        ' the decimal separator.
-                        frmEntryProtocol.malatitude = CDbl(Replace(Me.lstViewSite.Items(intSiteSelect).SubItems(2).Text, ".", ","))
+                        ' Parsed with the invariant culture; a comma is swapped for a dot so
+                        ' coordinates written with either separator parse on any device.
+                        frmEntryProtocol.malatitude = Double.Parse(Replace(Me.lstViewSite.Items(intSiteSelect).SubItems(2).Text, ",", "."), System.Globalization.CultureInfo.InvariantCulture)
                     Else
                         frmEntryProtocol.malatitude = Nothing 'conversion inutile ?
                     End If
@@ -59,7 +59,7 @@ Public Class frmEntryChoixSite
                 End Try
                 Try
                     If Me.lstViewSite.Items(intSiteSelect).SubItems(3).Text <> "" Then
-                        frmEntryProtocol.malongitude = CDbl(Replace(Me.lstViewSite.Items(intSiteSelect).SubItems(3).Text, ".", ","))
+                        frmEntryProtocol.malongitude = Double.Parse(Replace(Me.lstViewSite.Items(intSiteSelect).SubItems(3).Text, ",", "."), System.Globalization.CultureInfo.InvariantCulture)
                     Else
                         frmEntryProtocol.malongitude = Nothing
                     End If
@@ -68,7 +68,7 @@ Public Class frmEntryChoixSite
                 End Try
                 Try
                     If Me.lstViewSite.Items(intSiteSelect).SubItems(4).Text <> "" Then
-                        frmEntryProtocol.monaltitude = CDbl(Replace(Me.lstViewSite.Items(intSiteSelect).SubItems(4).Text, ".", ","))
+                        frmEntryProtocol.monaltitude = Double.Parse(Replace(Me.lstViewSite.Items(intSiteSelect).SubItems(4).Text, ",", "."), System.Globalization.CultureInfo.InvariantCulture)
                     Else
                         frmEntryProtocol.monaltitude = Nothing
                     End If
@@ -77,7 +77,7 @@ Public Class frmEntryChoixSite
                 End Try
                 Try
                     If Me.lstViewSite.Items(intSiteSelect).SubItems(5).Text <> "" Then
-                        frmEntryProtocol.maprecision = CDbl(Replace(Me.lstViewSite.Items(intSiteSelect).SubItems(5).Text, ".", ","))
+                        frmEntryProtocol.maprecision = Double.Parse(Replace(Me.lstViewSite.Items(intSiteSelect).SubItems(5).Text, ",", "."), System.Globalization.CultureInfo.InvariantCulture)
                     Else
                         frmEntryProtocol.maprecision = CDbl(0) 'conversion ?
                     End If
@@ -136,9 +136,9 @@ Public Class frmEntryChoixSite
                 intLenZD = maZoneEtudeTmp.Length
 
                 If intLenZD >= intLenNom1 Then
-                    ' Only the site name is uppercased, so the typed text matches only when it is
-                    ' itself uppercase.
-                    If maZoneEtudeTmp.ToUpper.Substring(0, intLenNom1) = Me.txtNom1.Text() Then
+                    ' Both the site name and the typed text are uppercased, so the match ignores
+                    ' case.
+                    If maZoneEtudeTmp.ToUpper.Substring(0, intLenNom1) = Me.txtNom1.Text().ToUpper Then
                         Me.lstViewSite.Items(intFirstIndex).Selected = True
                         intLastIndexOfSelectedItems = intFirstIndex
                         ' For matches past the fourth row, except the last row, the row four above
