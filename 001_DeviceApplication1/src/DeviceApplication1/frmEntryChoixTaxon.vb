@@ -87,12 +87,12 @@ Public Class frmEntryChoixTaxon
 
             '--> tester si on a un code ASCII > au taxon à chercher 
             '--> dans à liste, amener immédiatement la recherche au début de la liste
-            If Asc(lstViewEsp.Items(intLastIndexOfSelectedItems).SubItems(1).Text.Substring(0, 1)) > _
-                    Asc(txtNom1.Text.Substring(0, 1)) Then
+            If String.Compare(lstViewEsp.Items(intLastIndexOfSelectedItems).SubItems(1).Text, _
+                    txtNom1.Text, True) > 0 Then
 
-                ' The search resumes from the last match. If that entry's first letter sorts after
-                ' the typed first letter (for example the last match was "Pic" and the text now
-                ' starts with "B"), the match lies earlier in the list, so the search restarts
+                ' The search resumes from the last match. If that entry's name sorts after
+                ' the typed text (for example the last match was "Pic" and the text now
+                ' starts with "B"), the match may lie earlier in the list, so the search restarts
                 ' from the top.
                 intLastIndexOfSelectedItems = 0
 
@@ -131,6 +131,7 @@ Public Class frmEntryChoixTaxon
             '--> quand l'utilisateur fait un backespace
             '----------------------------------------------
         Else '--> if txtNom1 = "" Then
+            intLastIndexOfSelectedItems = 0
             lstViewEsp.Items(0).Selected = True
         End If
         '----------------------------------------------
