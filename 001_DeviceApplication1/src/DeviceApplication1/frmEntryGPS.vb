@@ -61,8 +61,8 @@ Public Class frmEntryGPS
                 frmEntryProtocol.malatitude = oCurrentGpsPosition.roundLatitude()
                 frmEntryProtocol.monaltitude = oCurrentGpsPosition.roundAltitude()
                 frmEntryProtocol.madop = oCurrentGpsPosition.dopH
-                ' Worked number: dopH 2 gives 7 * 7 * 2 = 98.
-                frmEntryProtocol.maprecision = (7 * 7 * CInt(IIf(IsNothing(oCurrentGpsPosition.dopH), 50, oCurrentGpsPosition.dopH))) ' Geoframework gère mal la perte de satellite ca peut créer une valeur nulle!!
+                ' Worked number: dopH 2 gives 7 * 2 = 14.
+                frmEntryProtocol.maprecision = (7 * CInt(IIf(IsNothing(oCurrentGpsPosition.dopH), 50, oCurrentGpsPosition.dopH))) ' Geoframework gère mal la perte de satellite ca peut créer une valeur nulle!!
 
             Else
                 Me.lblLatitude.Text = Nothing
