@@ -44,6 +44,7 @@ Public Class frmEntryProtocol
             ctl = Me.Controls(i)
             If ctl.Name = "txtProtValeurVar1" Or ctl.Name = "txtProtValeurVar2" Then
                 Me.Controls.Remove(ctl)
+                ctl.Dispose()
             End If
         Next
         'Création des différents controles
@@ -243,7 +244,7 @@ Public Class frmEntryProtocol
                     objField = ctl
 
                     If objField.CmbValue.SelectedItem <> "" Then strValue = objField.CmbValue.SelectedItem.ToString
-                    objField.CmbValue.SelectedItem = 0
+                    If objField.CmbValue.Items.Count > 0 Then objField.CmbValue.SelectedIndex = 0
 
                 Case "sexCount"
                     Dim objField As CtlFieldSexCount
