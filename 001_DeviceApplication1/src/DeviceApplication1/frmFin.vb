@@ -29,7 +29,7 @@ Public Class frmFin
         Public BackupBatteryFullLifeTime As Int32
     End Structure
 
-    Private Declare Function GetSystemPowerStatusEx Lib "Coredll.dll" (ByRef pstatus As SYSTEM_POWER_STATUS_EX) As Boolean
+    Private Declare Function GetSystemPowerStatusEx Lib "Coredll.dll" (ByRef pstatus As SYSTEM_POWER_STATUS_EX, ByVal fUpdate As Boolean) As Boolean
 
 
     Private Sub btnNvLieu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNvLieu.Click
@@ -53,7 +53,7 @@ Public Class frmFin
     End Sub
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Dim pstatus As SYSTEM_POWER_STATUS_EX
-        If GetSystemPowerStatusEx(pstatus) Then
+        If GetSystemPowerStatusEx(pstatus, True) Then
             TextBox1.Text = "Niveau de batterie = " & pstatus.BatteryLifePercent & "%"
         End If
         ' The bounds are inclusive: 15 stays dark gray, 16 goes light gray, and 4 beeps.
