@@ -71,6 +71,7 @@ Public Class frmListeEsp
                 End If
             Next
         Else
+            intLastIndexOfSelectedItems = 0
             lstEsp.SelectedItem = lstEsp.Items(0)
 
         End If
