@@ -25,9 +25,9 @@ Public Class frmLocalisation
             ' comma-decimal culture; lbDop keeps the original text.
             LecteurGPS.TXT_Dop.Text = Replace(LecteurGPS.TXT_Dop.Text, ".", ",")
 
-            ' DOP 1,5 rounds to 2, giving 96; the DOP must stay between 0 and 50 to fit the bar's
+            ' DOP 1,5 rounds to 2, giving 96; a DOP above 50 leaves the bar at 0 within its
             ' 0–100 range.
-            ProgressBar.Value = 100 - (2 * CInt(LecteurGPS.TXT_Dop.Text))
+            ProgressBar.Value = Math.Max(0, 100 - (2 * CInt(LecteurGPS.TXT_Dop.Text)))
             ' The product is not rounded: DOP 1,5 gives 10,5.
             lbPrecision.Text = 7 * LecteurGPS.TXT_Dop.Text
 
