@@ -22,9 +22,8 @@ Public Class frmNouvSite
                 lblLatitude.Text = oCurrentGpsPosition.latitude.ToString()
                 lblLongitude.Text = oCurrentGpsPosition.longitude.ToString()
                 lblAltitude.Text = oCurrentGpsPosition.altitude.ToString()
-                ' Rounds dopH to a whole number before multiplying, so precision is always a
-                ' multiple of 7; a dopH of 1.6 becomes 2, giving 14.
-                lblPrecision.Text = CInt(7 * CInt(oCurrentGpsPosition.dopH))
+                ' Multiplies dopH before rounding to a whole number; a dopH of 1.6 gives 11.
+                lblPrecision.Text = CInt(7 * oCurrentGpsPosition.dopH)
             Else
                 ' Without a fix the labels are emptied, so a site added now gets empty coordinate
                 ' fields.
@@ -57,8 +56,8 @@ Public Class frmNouvSite
                 'PUT DATA INTO LISTVIEW
 
                 PutDataIntoListView(";" & tb_NomSite.Text & ";" & ClsFunctions.ChangeDecimalSeparator(lblLatitude.Text, SeparateurDecimal, ".") & ";" & ClsFunctions.ChangeDecimalSeparator(lblLongitude.Text, SeparateurDecimal, ".") & ";" & lblAltitude.Text & ";" & ClsFunctions.ChangeDecimalSeparator(lblPrecision.Text, SeparateurDecimal, "."), frmEntryChoixSite.lstViewSite)
-                ' One space is not equal to "", so the empty-name check accepts it.
-                tb_NomSite.Text = " "
+                ' The name box is emptied, so the next add needs a new name.
+                tb_NomSite.Text = ""
 
                 ArrangeListView(frmEntryChoixSite.lstViewSite, 1)
 
