@@ -162,7 +162,7 @@ Public Class frmParamGPS
 
     Private Sub AltitudeChanged(ByVal sender As Object, ByVal e As DistanceEventArgs)
         oCurrentGpsPosition.altitude = e.Distance.ToMeters().Value
-        Altitude.Text = strAltitude
+        Altitude.Text = e.Distance.ToString()
     End Sub
 
     Private Sub NmeaInterpreter1_SpeedChanged(ByVal sender As Object, ByVal e As SpeedEventArgs)
@@ -232,12 +232,12 @@ Public Class frmParamGPS
         If CInt(e.DilutionOfPrecision.Value) < 49 Then
             GpsStatus = CtlLightGPSTrack.GpsLightStatus.statusOn
             ChangeCtlLightGpsStatus(GpsStatus)
-            oCurrentGpsPosition.altitude = Nothing
-            oCurrentGpsPosition.latitude = Nothing
-            oCurrentGpsPosition.longitude = Nothing
         Else
             GpsStatus = CtlLightGPSTrack.GpsLightStatus.statusOnWithoutSignal
             ChangeCtlLightGpsStatus(GpsStatus)
+            oCurrentGpsPosition.altitude = Nothing
+            oCurrentGpsPosition.latitude = Nothing
+            oCurrentGpsPosition.longitude = Nothing
         End If
 
 
@@ -373,6 +373,11 @@ Public Class frmParamGPS
     Public Sub StopGPS(ByVal booOnCLose As Boolean)
         NmeaInterpreter1.Stop()
 
+        If Not IsNothing(oCurrentDevice) Then
+            RemoveHandler oCurrentDevice.Connecting, AddressOf Device_Connecting
+            RemoveHandler oCurrentDevice.Connected, AddressOf Device_Connected
+        End If
+
         If booOnCLose = True Then
             m_isGpsInterpreteurOpen = False
 
@@ -457,7 +462,7 @@ Public Class frmParamGPS
         ' 50.
         If Not IsNothing(oCurrentGpsPosition.dopH) And Not IsNothing(oCurrentGpsPosition.latitude) And Not IsNothing(oCurrentGpsPosition.longitude) Then
             If oCurrentGpsPosition.dopH <= 50 Then
-                Dim TrackNow = Now
+                Dim TrackNow = Now.ToUniversalTime()
                 Dim szDateNow As String = TrackNow.ToString("yyyy-MM-ddTHH:mm:ssZ")
 
                 If frmUtilityTracks.Txt_TrackStatus.Text = "true" Then
