@@ -10,8 +10,7 @@ Public Class frmParamProtocole
             OpenFileDialog1.InitialDirectory = FormMain.NSDossier
             OpenFileDialog1.Filter = "Fichiers XML|*.XML"
             ' Appel de la boite de dialog d'ouverture de fichier
-            OpenFileDialog1.ShowDialog()
-            x = OpenFileDialog1.FileName
+            If OpenFileDialog1.ShowDialog() = DialogResult.OK Then x = OpenFileDialog1.FileName Else x = ""
             ' Si l’on a selectionné un fichier
             If x <> "" Then
                 'Chargement de la liste des listes dispo
