@@ -51,7 +51,7 @@ Public Class frmParamTaxon
                 ' Taxon" header layout.
                 PutDataIntoListView(tax, frmEntryChoixTaxon.lstViewEsp)
 
-                txtAjouEsp.Text = " "
+                txtAjouEsp.Text = ""
 
                 'Arranger la listview
                 ArrangeListView(frmEntryChoixTaxon.lstViewEsp, 1)
@@ -72,10 +72,9 @@ Public Class frmParamTaxon
 
     Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
         Try
-            Dim FileName As Object
+            Dim FileName As Object = ""
             OpenFileDialog1.Filter = "Fichiers texte|*.txt"
-            OpenFileDialog1.ShowDialog()
-            FileName = OpenFileDialog1.FileName
+            If OpenFileDialog1.ShowDialog() = DialogResult.OK Then FileName = OpenFileDialog1.FileName
 
             If FileName <> "" Then
                 Cursor.Current = Cursors.WaitCursor 'change le curseur
