@@ -119,6 +119,7 @@ Public Class frmSaisie
     Private Sub btn_Plus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Plus.Click
         Dim a As Integer = 0
         Dim i As Integer
+        If Not IsNumeric(Me.txt_Valeur.Text) Then Exit Sub
         ' Counts up to the entered value, so a negative entry leaves i at 0 and gives 1, and "4"
         ' gives 5. CInt raises on non-numeric text.
         Do While i < CInt(Me.txt_Valeur.Text)
@@ -131,6 +132,7 @@ Public Class frmSaisie
     Private Sub btn_Moins_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Moins.Click
         Dim a As Integer = 0
         Dim j As Integer
+        If Not IsNumeric(Me.txt_Valeur.Text) Then Exit Sub
         Do While j < CInt(Me.txt_Valeur.Text)
             j += 1
         Loop
