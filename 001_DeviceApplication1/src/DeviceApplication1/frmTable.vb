@@ -128,6 +128,7 @@ Public Class frmTable
             Return False
         End Try
         s.Close()
+        Return True
     End Function
 
     ''' <summary>
@@ -149,6 +150,7 @@ Public Class frmTable
             Return False
         End Try
         s.Close()
+        Return True
     End Function
     Private Function Enregistrer3(ByVal wFichier2 As String) As Boolean
         Dim s As IO.StreamWriter
@@ -166,6 +168,7 @@ Public Class frmTable
             Return False
         End Try
         s.Close()
+        Return True
     End Function
 
     ''' <summary>
@@ -241,16 +244,16 @@ Public Class frmTable
             ' here.
             DataOBS += "         <DATE>" & mdatasource.Rows.Item(iPosX)(0) & "</DATE>" & EndLine
             DataOBS += "    </WHEN>" & EndLine
-            DataOBS += "    <ESPECE>" & mdatasource.Rows.Item(iPosX)(1) & "</ESPECE>" & EndLine
+            DataOBS += "    <ESPECE>" & EchapperXml(Convert.ToString(mdatasource.Rows.Item(iPosX)(1))) & "</ESPECE>" & EndLine
             DataOBS += "    <NOMBRE>" & mdatasource.Rows.Item(iPosX)(2) & "</NOMBRE>" & EndLine
             DataOBS += "    <WHERE>" & EndLine
             DataOBS += "        <LONGITUDE>" & mdatasource.Rows.Item(iPosX)(3) & "</LONGITUDE>" & EndLine
             DataOBS += "        <LATITUDE>" & mdatasource.Rows.Item(iPosX)(4) & "</LATITUDE>" & EndLine
             DataOBS += "        <DOP>" & mdatasource.Rows.Item(iPosX)(5) & "</DOP>" & EndLine
             DataOBS += "        <PRECISION>" & mdatasource.Rows.Item(iPosX)(6) & "</PRECISION>" & EndLine
-            DataOBS += "        <ZONE>" & mdatasource.Rows.Item(iPosX)(7) & "</ZONE>" & EndLine
+            DataOBS += "        <ZONE>" & EchapperXml(Convert.ToString(mdatasource.Rows.Item(iPosX)(7))) & "</ZONE>" & EndLine
             DataOBS += "    </WHERE>" & EndLine
-            DataOBS += "    <OBSERVATEUR>" & mdatasource.Rows.Item(iPosX)(8) & "</OBSERVATEUR>" & EndLine
+            DataOBS += "    <OBSERVATEUR>" & EchapperXml(Convert.ToString(mdatasource.Rows.Item(iPosX)(8))) & "</OBSERVATEUR>" & EndLine
             DataOBS += "</OBSERVATION>" & EndLine
 
         Next iPosX
@@ -278,6 +281,7 @@ Public Class frmTable
             wresultat = wresultat & mdatasource.Columns(j).ColumnName & ";"
 
         Next
+        wresultat = wresultat.Remove(wresultat.Length - 1, 1)
         wresultat = wresultat & vbCrLf
         For i = 0 To mdatasource.Rows.Count - 1
             For j = 0 To mdatasource.Columns.Count - 1
@@ -326,10 +330,10 @@ Public Class frmTable
             whdop = mdatasource.Rows(i)(5)
             wobserv = mdatasource.Rows(i)(8)
             wChaine = wChaine & "  <Placemark>" & vbCrLf
-            wChaine = wChaine & "    <name>" & wnom & "</name>" & vbCrLf
+            wChaine = wChaine & "    <name>" & EchapperXml(wnom) & "</name>" & vbCrLf
             wChaine = wChaine & "     <description>" & vbCrLf
 
-            wChaine = wChaine & "     <nombre>nombre : " & wnumero & "</nombre> ; <HDOP>HDOP : " & whdop & "</HDOP> ; <observateur> observateur : " & wobserv & "</observateur>" & vbCrLf
+            wChaine = wChaine & "     <nombre>nombre : " & wnumero & "</nombre> ; <HDOP>HDOP : " & whdop & "</HDOP> ; <observateur> observateur : " & EchapperXml(wobserv) & "</observateur>" & vbCrLf
             wChaine = wChaine & "     </description>" & vbCrLf
 
             wChaine = wChaine & "    <Point>" & vbCrLf
@@ -361,6 +365,14 @@ Public Class frmTable
         wdialog.Dispose()
     End Sub
 
+
+    ''' <summary>
+    ''' Returns the text with the XML special characters replaced by entities.
+    ''' </summary>
+    Private Function EchapperXml(ByVal wTexte As String) As String
+        If wTexte Is Nothing Then Return ""
+        Return wTexte.Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;")
+    End Function
 
     Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox2.TextChanged
 
