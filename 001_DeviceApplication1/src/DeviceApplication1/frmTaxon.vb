@@ -27,7 +27,7 @@ Public Class frmTaxon
 
         End If
 
-        txtAjouEsp.Text = " " ' vide la textbox
+        txtAjouEsp.Text = "" ' vide la textbox
         FctMAJListEspeces("Espèce ajoutée")
     End Sub
     Public Sub FctMAJListEspeces(ByVal strMessage As String)
@@ -52,8 +52,9 @@ Public Class frmTaxon
     End Sub
     Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
         'bouton permettant de parcourir le périph
-        OpenFileDialog1.ShowDialog()
-        txtFilename.Text = OpenFileDialog1.FileName
+        If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            txtFilename.Text = OpenFileDialog1.FileName
+        End If
 
     End Sub
     Private Sub btnLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoad.Click
