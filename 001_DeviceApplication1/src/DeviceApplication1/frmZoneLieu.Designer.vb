@@ -48,7 +48,7 @@ Partial Class frmZoneLieu
         'lstAlfaB
         '
         Me.lstAlfaB.Font = New System.Drawing.Font("Arial", 18.0!, System.Drawing.FontStyle.Bold)
-        Me.lstAlfaB.Items.Add("A ")
+        Me.lstAlfaB.Items.Add("A")
         Me.lstAlfaB.Items.Add("B")
         Me.lstAlfaB.Items.Add("C")
         Me.lstAlfaB.Items.Add("D")
