@@ -28,7 +28,7 @@ Public Class ClsImageProperties
             ' Visual Basic converts the date to text using the current culture. At load the text
             ' is converted back the same way, so both ends need the same culture for the value to
             ' round-trip. A Whendate with no value is written as an empty DATE.
-            writer.WriteElementString("DATE", m_Whendate)
+            writer.WriteElementString("DATE", If(m_Whendate.HasValue, CStr(m_Whendate.Value), ""))
             writer.WriteEndElement() 'WHEN
 
             '<WHERE>
