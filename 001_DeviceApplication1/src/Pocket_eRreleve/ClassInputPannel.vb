@@ -30,6 +30,7 @@ Namespace Pocket_eRreleve
                 Else
                     Me.ShowSIP()
                 End If
+                Return ipSIP.Enabled
             Catch ex As Exception
             End Try
         End Function
