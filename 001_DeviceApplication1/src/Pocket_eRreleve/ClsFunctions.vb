@@ -249,8 +249,7 @@ Module ClsFunctions
             xw = XmlWriter.Create(sw, xwSettings)
 
             xw.WriteProcessingInstruction("xml", "version=""1.0"" encoding=""utf-8"" standalone=""no"" ")
-            xw.WriteStartElement("kml")
-            xw.WriteElementString("xmlns", "http://www.opengis.net/kml/2.2")
+            xw.WriteStartElement("kml", "http://www.opengis.net/kml/2.2")
             xw.WriteStartElement("Document")
             njlRelevesfieldworker1 = xmld.SelectNodes("/RELEVES/RELEVE")
             For Each nodeRELEVE In njlRelevesfieldworker1
@@ -287,7 +286,7 @@ Module ClsFunctions
                 ' KML expects longitude before latitude.
                 xw.WriteElementString("coordinates", nodeRELEVE.SelectNodes("./WHERE/LONGITUDE").Item(0).InnerText & _
                                                     "," & nodeRELEVE.SelectNodes("./WHERE/LATITUDE").Item(0).InnerText & _
-                                                    ",," & nodeRELEVE.SelectNodes("./WHERE/ELEVATION").Item(0).InnerText)
+                                                    "," & nodeRELEVE.SelectNodes("./WHERE/ELEVATION").Item(0).InnerText)
                 xw.WriteEndElement()
                 xw.WriteEndElement()
             Next
@@ -366,7 +365,7 @@ Module ClsFunctions
                         strRet = strRet & nodeTAXON.SelectNodes("./TAXON/PHOTO").Item(0).InnerText & ";" ' PHOTO
                     End If
                     'détail donnée quantitative
-                    njlObservations = nodeRELEVE.SelectNodes("./WHAT/OBSERVATIONS/OBSERVATION")
+                    njlObservations = nodeTAXON.SelectNodes("./OBSERVATIONS/OBSERVATION")
                     For Each nodeOBSERVATION In njlObservations
                         strRet = strRet & nodeOBSERVATION.SelectNodes("./VALUE").Item(0).InnerText & ";"
                     Next
@@ -561,13 +560,16 @@ Module ClsFunctions
 
             If vResultCam = DialogResult.OK Then
                 FN = mCameraCapture.FileName
+                nomphoto = Path.GetFileName(FN)
                 MsgBox(My.Resources.Images.pictureMessageSaved & FN, MsgBoxStyle.ApplicationModal + MsgBoxStyle.Information, "Pocket eReleve")
 
+            Else
+                nomphoto = "Null"
             End If
             mCameraCapture.Dispose()
 
-            ' Returns the proposed default name, not mCameraCapture.FileName, and returns it even
-            ' when the dialog is cancelled.
+            ' Returns the file name of the saved photo, or the text "Null" when the dialog is
+            ' cancelled.
             Return nomphoto
         Catch
             MsgBox(My.Resources.Images.pictureErrorDevice, MsgBoxStyle.ApplicationModal + MsgBoxStyle.Critical, "Pocket eReleve")
@@ -626,6 +628,7 @@ Module ClsFunctions
                 frmEntryPhotoGeoref.LblAffichage.Text = My.Resources.Images.pictureMessageSaved & FN
             Else
                 ' A cancelled capture also returns the text "Null".
+                mCameraCapture.Dispose()
                 Return "Null"
             End If
 
