@@ -43,7 +43,7 @@ Public Class ClsImageProperties
             writer.WriteStartElement("GEO_IMAGE")
             'When 
             writer.WriteStartElement("WHEN")
-            writer.WriteElementString("DATE", CType(m_Whendate, String))
+            writer.WriteElementString("DATE", If(m_Whendate.HasValue, CType(m_Whendate.Value, String), ""))
             writer.WriteEndElement() 'WHEN
 
             'where 
@@ -157,7 +157,8 @@ Public Class ClsImageProperties
             Dim sr As New System.IO.StringReader(sXmlObservation)
             oXmlDoc.Load(sr)
             ' date
-            InitWhen(CDate(oXmlDoc.SelectNodes("/GEO_IMAGE/WHEN/DATE").Item(0).InnerText))
+            Dim sDate As String = oXmlDoc.SelectNodes("/GEO_IMAGE/WHEN/DATE").Item(0).InnerText
+            If sDate = "" Then InitWhen(Nothing) Else InitWhen(CDate(sDate))
 
 
             ' where
