@@ -81,7 +81,7 @@ Public Class ClsStation
             writer.WriteStartElement("WHO")
             ' The attribute has to be written right after WriteStartElement and before any child
             ' element, or XmlWriter throws. When loading, NB is converted with CType to Integer,
-            ' so empty text there makes the load fail.
+            ' and empty text there is read back as a null count.
             writer.WriteAttributeString("NB", m_WhoFWNb.ToString())
             writer.WriteElementString("FIELDWORKER1_ID", m_WhoFW1ID.ToString())
             writer.WriteElementString("FIELDWORKER1_NAME", m_WhoFW1Name)
@@ -165,10 +165,13 @@ Public Class ClsStation
                 oXmlDoc.SelectNodes("/RELEVE/WHERE/COMMENTS").Item(0).InnerText)
 
             ' who
+            Dim sFwNb As String = oXmlDoc.SelectNodes("/RELEVE/WHO").Item(0).Attributes.GetNamedItem("NB").Value
+            Dim iFwNb As Nullable(Of Integer) = Nothing
+            If sFwNb <> "" Then iFwNb = CType(sFwNb, Integer)
             InitWho(ClsFunctions.GetNodeTypeInteger(oXmlDoc, "/RELEVE/WHO/FIELDWORKER1_ID"), _
             oXmlDoc.SelectNodes("/RELEVE/WHO/FIELDWORKER1_NAME").Item(0).InnerText, _
             ClsFunctions.GetNodeTypeInteger(oXmlDoc, "/RELEVE/WHO/PROJ_ID"), _
-            oXmlDoc.SelectNodes("/RELEVE/WHO/PROJ_NAME").Item(0).InnerText, CType(oXmlDoc.SelectNodes("/RELEVE/WHO").Item(0).Attributes.GetNamedItem("NB").Value, Integer))
+            oXmlDoc.SelectNodes("/RELEVE/WHO/PROJ_NAME").Item(0).InnerText, iFwNb)
 
             ' what
             Dim oWhatNodeLst = oXmlDoc.SelectNodes("/RELEVE/WHAT")
