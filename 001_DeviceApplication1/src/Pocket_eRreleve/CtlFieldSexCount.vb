@@ -10,7 +10,7 @@ Public Class CtlFieldSexCount
             ' The box text is inserted verbatim, so an empty unknown box gives <unknown></unknown>
             ' rather than 0.
             _summary = "<SexCount><male>" & TxtMaleValue.Text & "</male><female>" & TxtFemaleValue.Text & "</female><unknown>" & _
-                            TxtUnknownValue.Text & "</unknown>"
+                            TxtUnknownValue.Text & "</unknown></SexCount>"
             Return _summary
         End Get
         Set(ByVal m_summary As String)
