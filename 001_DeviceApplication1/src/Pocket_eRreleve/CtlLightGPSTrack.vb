@@ -81,7 +81,7 @@ Public Class CtlLightGPSTrack
 
     'Changing defaults in property window does not change the rendering of the control
     'methods created by hand to insure the control draws with the correct default
-    Public Function ShouldSerializeGPSStatus() As Boolean
+    Public Function ShouldSerializeGpsStatus() As Boolean
         If mGpsStatus = GpsLightStatus.statusOff Then
             Return False
         Else
@@ -105,7 +105,6 @@ Public Class CtlLightGPSTrack
 
         Dim grfGraphics As Graphics = pe.Graphics
         DrawLight(mGpsStatus, mTrackStatus, grfGraphics)
-        grfGraphics.Dispose()
 
     End Sub
 #End Region
@@ -150,10 +149,12 @@ Public Class CtlLightGPSTrack
         ' The track light's top sits at 10% of the width; width 10 puts it at y 1 to 9.
         YoffSet = 0 + CInt(Me.Size.Width * 0.1)
 
+        bdrBrush.Dispose()
         bdrBrush = New SolidBrush(lightColor)
         grfGraphics.DrawEllipse(bdrPen, myX, YoffSet, myWidth, myHeight)
         grfGraphics.FillEllipse(bdrBrush, myX, YoffSet, myWidth, myHeight)
         bdrBrush.Dispose()
+        bdrPen.Dispose()
     End Sub
 #End Region
 
