@@ -152,9 +152,10 @@ Module Fonctions
                     strContenu = sReader.ReadLine()
                     If Not strContenu Is Nothing Then
                         If ctlDataSource.GetType.ToString = "System.Windows.Forms.TextBox" Then
-                            ' Each line replaces the previous text, so a TextBox ends up holding
-                            ' only the last line of the file.
-                            ctlDataSource.Text = strContenu.ToString
+                            ' Each line is appended to the text, so a TextBox ends up holding
+                            ' the whole file.
+                            If iIndexLine > 0 Then ctlDataSource.Text = ctlDataSource.Text & vbCrLf
+                            ctlDataSource.Text = ctlDataSource.Text & strContenu.ToString
                         ElseIf ctlDataSource.GetType.ToString = "System.Windows.Forms.ListBox" Then
                             CType(ctlDataSource, ListBox).Items.Add(strContenu.ToString)
                         ElseIf ctlDataSource.GetType.ToString = "System.Windows.Forms.ListView" Then
@@ -367,6 +368,7 @@ Module Fonctions
                 Return True
             Catch ex As Exception
                 sWriter.Close()
+                Throw New Exception(ex.Message)
             End Try
 
         Catch ex As Exception
@@ -426,6 +428,7 @@ Module Fonctions
                     Next
                 Catch ex As Exception
                     If Not sWriter Is Nothing Then sWriter.Close()
+                    Throw New Exception(ex.Message)
                 End Try
             End If
             sWriter.Close()
@@ -451,11 +454,10 @@ Module Fonctions
 
         Dim sfdLog As New SaveFileDialog
         Try
-            ' When a name is given, the file is written directly and the function leaves without
-            ' setting its result. True is returned only when the name came from the dialog.
+            ' When a name is given, the file is written directly and True is returned.
             If strFileName <> "" Then
                 SaveString(strFileName, strData)
-                Exit Function
+                Return True
             Else
                 sfdLog.Filter = strFilter
                 Dim dr As System.Windows.Forms.DialogResult
@@ -477,6 +479,8 @@ Module Fonctions
 
         Catch ex As Exception
             MsgBox("Export non réussi:" & ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly)
+        Finally
+            sfdLog.Dispose()
         End Try
     End Function
 
@@ -665,7 +669,7 @@ Module Fonctions
                         strTrackContent = strTrackContent & xRecord.InnerXml
                     Next
                 Catch ex As Exception
-
+                    Throw New Exception(ex.Message)
                 End Try
             End If
 
@@ -742,6 +746,7 @@ Module Fonctions
                 SaveString(strDirectoryName & "Geo_Picture-du_" & strDate & ".xml", oListImg.ExportListObsTOXML)
             Catch ex As Exception
                 MsgBox(ex.Message, vbExclamation + vbOKOnly, "Pocket eRelevé")
+                Exit Sub
             End Try
             MsgBox("Picture metatdata saved. File : " & strDirectoryName & "Geo_Picture-du_" & strDate & ".xml", vbInformation + vbOKOnly, "Pocket eRelevé")
         End If
