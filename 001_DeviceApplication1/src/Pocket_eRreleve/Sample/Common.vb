@@ -283,6 +283,7 @@ Friend NotInheritable Class Common
                      New Rectangle(0, 0, width * ScreenFactor, height * ScreenFactor), _
                      New Rectangle(0, 0, cache.Width, cache.Height), _
                      GraphicsUnit.Pixel)
+        bg.Dispose()
         ' The decoded source is only needed for the copy, so it is released before returning.
         cache.Dispose()
         Return b
