@@ -74,17 +74,17 @@ Public Class MainDialogListItem
                 Case Else
                     ' If the first two words total at most 26 characters, not counting the space,
                     ' they share the first line. For example, 10 + 12 = 22 keeps them together,
-                    ' and the third word goes below. Otherwise the first word stands alone and
-                    ' words two and three share the second line.
+                    ' and the remaining words go below. Otherwise the first word stands alone and
+                    ' the remaining words share the second line.
                     If tableau(0).Length + tableau(1).Length < 27 Then
                     	Dim strligne1 As String
                     	strligne1 = tableau(0).ToString + " " + tableau(1).ToString
                         g.DrawString(strligne1, Common.Instance.Font, BrushFont, Me.Rectangle.Left + 40 * Me.ScreenFactor, Me.Rectangle.Top + 8 * Me.ScreenFactor)
-                        g.DrawString(tableau(2).ToString, Common.Instance.Font, BrushFont, Me.Rectangle.Left + 40 * Me.ScreenFactor, Me.Rectangle.Top + taille.Height + 10 * Me.ScreenFactor)
+                        g.DrawString(String.Join(" ", tableau, 2, tablong - 2), Common.Instance.Font, BrushFont, Me.Rectangle.Left + 40 * Me.ScreenFactor, Me.Rectangle.Top + taille.Height + 10 * Me.ScreenFactor)
                     Else
                     	g.DrawString(tableau(0), Common.Instance.Font, BrushFont, Me.Rectangle.Left + 40 * Me.ScreenFactor, Me.Rectangle.Top + 8 * Me.ScreenFactor)     
                     	Dim strligne2 As String
-                    	strligne2 = tableau(1).ToString + " " + tableau(2).ToString
+                    	strligne2 = String.Join(" ", tableau, 1, tablong - 1)
                     	g.DrawString(strligne2, Common.Instance.Font, BrushFont, Me.Rectangle.Left + 40 * Me.ScreenFactor, Me.Rectangle.Top + taille.Height + 10 * Me.ScreenFactor)
                         
                     End If
