@@ -81,12 +81,14 @@ Public Class clsFieldGroup : Inherits ClsFieldsGenerique
 
             'recuperation des sous noeuds de item du premier field_list pour la liste 1
             xNoeudP_List = xNList(0).SelectNodes("items/itemlist")
-            ' Unlike the single list field, the language is not checked here. Every itemlist
-            ' replaces list 1, so the last one in the document wins, whatever its language.
+            ' As for the single list field, only the itemlist in the device language fills
+            ' list 1.
             For Each xNoeud_tempo In xNoeudP_List
                 strsens = xNoeud_tempo.Attributes(0).Value
                 'creation d'un item
-                Me.m_items1 = AddListSimpleItem(xNoeud_tempo.InnerText, strsens)
+                If strsens = Fonctions.OsLanguage Then
+                    Me.m_items1 = AddListSimpleItem(xNoeud_tempo.InnerText, strsens)
+                End If
 
             Next
 
@@ -113,12 +115,13 @@ Public Class clsFieldGroup : Inherits ClsFieldsGenerique
 
             'recuperation des sous noeuds de item
             xNoeudP_List = xNList(1).SelectNodes("items/itemlist")
-            ' As for list 1, every itemlist replaces list 2 whatever its language, so the last one
-            ' wins.
+            ' As for list 1, only the itemlist in the device language fills list 2.
             For Each xNoeud_tempo In xNoeudP_List
                 strsens = xNoeud_tempo.Attributes(0).Value
                 'creation d'un item
-                Me.m_items2 = AddListSimpleItem(xNoeud_tempo.InnerText, strsens)
+                If strsens = Fonctions.OsLanguage Then
+                    Me.m_items2 = AddListSimpleItem(xNoeud_tempo.InnerText, strsens)
+                End If
 
             Next
 
