@@ -70,11 +70,14 @@ Public Class frmDataChoix
             OpenFileDialog1.InitialDirectory = FormMain.NSDossier
             OpenFileDialog1.Filter = "Fichiers nsml|RecupObs_*.nsml"
 
-            OpenFileDialog1.ShowDialog()
+            If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then
+                MsgBox(My.Resources.Images.Resources.fileLoadCanceled, MsgBoxStyle.Exclamation, "Pocket eRelevé")
+                Exit Sub
+            End If
 
             sOutputPathName = OpenFileDialog1.FileName
 
-            ' A cancelled dialog leaves a name far shorter than 46 characters, so Substring throws
+            ' A name far shorter than 46 characters makes Substring throw,
             ' and the catch shows the load-cancelled message.
             Dim len As Short = sOutputPathName.ToString.Length
             ' Fixed offsets assume a 25-character folder prefix: characters 25 to 33 must be
@@ -112,6 +115,7 @@ Public Class frmDataChoix
                 MsgBox(My.Resources.Images.Resources.selectedFileName, MsgBoxStyle.Exclamation)
             End If
         Catch ex As Exception
+            Cursor.Current = Cursors.Default
             MsgBox(My.Resources.Images.Resources.fileLoadCanceled, MsgBoxStyle.Exclamation, "Pocket eRelevé")
         End Try
     End Sub
