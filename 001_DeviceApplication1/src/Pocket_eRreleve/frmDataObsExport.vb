@@ -96,7 +96,7 @@ Public Class frmDataObsExport
         Dim filetext As String = ""
 
         Try
-            exportNom = btn.Name.Split("-"c)(2)
+            exportNom = btn.Name.Split(New Char() {"-"c}, 3)(2)
             exportFormat = btn.Name.Split("-"c)(1)
 
             Dim exports As List(Of ClsPrExport) = CType(frmEntryChoixProtocol.olistProtocoles.Protocols(lastSelectedPr), clsProtocol).exports
