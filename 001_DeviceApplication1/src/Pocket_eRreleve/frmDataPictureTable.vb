@@ -46,7 +46,9 @@ Public Class frmDataPictureTable
                 ' The path is geoPictureDossier followed directly by the cell text; no separator
                 ' is added between them.
                 Imgi = New Bitmap(geoPictureDossier & NomImg)
+                Dim oldImg As Image = frmDataPictureShow.ImgGeo.Image
                 frmDataPictureShow.ImgGeo.Image = Imgi
+                If oldImg IsNot Nothing Then oldImg.Dispose()
                 frmDataPictureShow.Show()
                 Me.Hide()
             Else
