@@ -64,11 +64,12 @@ Public Class frmEntryChoixSite
                     End If
                 Catch ex As System.ArgumentOutOfRangeException
                     frmEntryProtocol.maZoneEtude = ""
+                    frmEntryProtocol.mawptname = ""
                 End Try
 
                 Try
                     If Me.lstViewSite.Items(indItem).SubItems.Item(2).Text <> "" Then
-                        frmEntryProtocol.malatitude = CType(Me.lstViewSite.Items(indItem).SubItems.Item(2).Text, Double)
+                        frmEntryProtocol.malatitude = Double.Parse(Replace(Me.lstViewSite.Items(indItem).SubItems.Item(2).Text, ",", "."), System.Globalization.CultureInfo.InvariantCulture)
                     Else
                         frmEntryProtocol.malatitude = Nothing
                     End If
@@ -78,7 +79,7 @@ Public Class frmEntryChoixSite
 
                 Try
                     If Me.lstViewSite.Items(indItem).SubItems.Item(3).Text <> "" Then
-                        frmEntryProtocol.malongitude = CType(Me.lstViewSite.Items(indItem).SubItems.Item(3).Text, Double)
+                        frmEntryProtocol.malongitude = Double.Parse(Replace(Me.lstViewSite.Items(indItem).SubItems.Item(3).Text, ",", "."), System.Globalization.CultureInfo.InvariantCulture)
                     Else
                         frmEntryProtocol.malongitude = Nothing
                     End If
@@ -89,10 +90,10 @@ Public Class frmEntryChoixSite
 
                 Try
                     If Me.lstViewSite.Items(indItem).SubItems.Item(4).Text <> "" Then
-                        ' The altitude text has its dots turned into commas before CType, which
-                        ' parses with the current culture, so "12.5" becomes "12,5" for a
-                        ' comma-decimal culture.
-                        frmEntryProtocol.monaltitude = CType(Replace(Me.lstViewSite.Items(indItem).SubItems.Item(4).Text, ".", ","), Double)
+                        ' The altitude text has its commas turned into dots and is parsed with the
+                        ' invariant culture, so "12,5" and "12.5" both read as 12.5 whatever the
+                        ' device culture.
+                        frmEntryProtocol.monaltitude = Double.Parse(Replace(Me.lstViewSite.Items(indItem).SubItems.Item(4).Text, ",", "."), System.Globalization.CultureInfo.InvariantCulture)
                     Else
                         frmEntryProtocol.monaltitude = Nothing
                     End If
@@ -102,7 +103,7 @@ Public Class frmEntryChoixSite
 
                 Try
                     If Me.lstViewSite.Items(indItem).SubItems.Item(5).Text <> "" Then
-                        frmEntryProtocol.maprecision = CType(Replace(Me.lstViewSite.Items(indItem).SubItems.Item(5).Text, ".", ","), Double)
+                        frmEntryProtocol.maprecision = Double.Parse(Replace(Me.lstViewSite.Items(indItem).SubItems.Item(5).Text, ",", "."), System.Globalization.CultureInfo.InvariantCulture)
                     Else
                         frmEntryProtocol.maprecision = 0
                     End If
@@ -159,8 +160,10 @@ Public Class frmEntryChoixSite
         If Me.txtNom1.Text <> "" Then
             findInListView(intLastIndexOfSelectedItems, Me.txtNom1.Text)
         Else
-            ' An empty filter goes back to row 0. This needs at least one row, or Items(0) throws.
-            lstViewSite.Items(0).Selected = True
+            ' An empty filter goes back to row 0 when the list has at least one row.
+            If lstViewSite.Items.Count > 0 Then
+                lstViewSite.Items(0).Selected = True
+            End If
         End If
     End Sub
 
