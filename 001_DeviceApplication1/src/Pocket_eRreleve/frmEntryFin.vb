@@ -148,9 +148,7 @@ Public Class frmEntryFin
 
     Private Sub frmEntryFin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Masque le bouton de saisie d'espèce si le protocole ne le prévoit pas
-        If Not frmEntryChoixProtocol.multiSpecies Then
-            btnNvEspèce.Hide()
-        End If
+        btnNvEspèce.Visible = frmEntryChoixProtocol.multiSpecies
     End Sub
 
     Private Sub btnNvValeur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNvValeur.Click
@@ -185,6 +183,7 @@ Public Class frmEntryFin
 
     Private Sub frmEntryFin_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus, Me.Activated, Me.VisibleChanged
         previous = Me.Name
+        btnNvEspèce.Visible = frmEntryChoixProtocol.multiSpecies
         ' For prospection, clearing the waypoint name makes the next GPS entry start with an empty
         ' field.
         If m_typeObs = "prospection" Then
