@@ -102,9 +102,9 @@ Public Class frmEntryGPS
         frmEntryProtocol.maZoneEtude = Nothing
 
 
-        ' Only longitude and latitude are checked here, not DOP, so this relies on actualiserGPS
-        ' having already rejected a weak fix.
-        If m_isFormGPSOpen And m_isGpsInterpreteurOpen And Not IsNothing(oCurrentGpsPosition.longitude) And Not IsNothing(oCurrentGpsPosition.latitude) Then
+        ' Longitude, latitude and DOP are checked here with the same limit as actualiserGPS, so a
+        ' weak fix is not taken as a position.
+        If m_isFormGPSOpen And m_isGpsInterpreteurOpen And Not IsNothing(oCurrentGpsPosition.longitude) And Not IsNothing(oCurrentGpsPosition.latitude) And Not IsNothing(oCurrentGpsPosition.dopH) AndAlso oCurrentGpsPosition.dopH < 50 Then
             frmEntryProtocol.maZoneEtude = Nothing
             frmEntryProtocol.madescription = Nothing
             If frmEntryChoixProtocol.multiSpecies Then
