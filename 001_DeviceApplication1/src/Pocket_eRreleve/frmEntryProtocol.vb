@@ -197,7 +197,8 @@ Public Class frmEntryProtocol
         ' a name of at least three characters.
         Me.Controls.Remove(Tab)
 
-        For Each cont In Me.Controls
+        For j = Me.Controls.Count - 1 To 0 Step -1
+            cont = Me.Controls(j)
             Dim Name As String = cont.Name
             ' The photo control sits on the form, not in a tab, so it is found by its "Pho" name
             ' prefix.
@@ -442,7 +443,8 @@ Public Class frmEntryProtocol
     End Sub
     ''' <summary>
     ''' Packs a control's value as "value;label;id", which instanciateFieldValueObject splits on
-    ''' ';'. Neither the value nor the label may contain ';', or the id is read from the wrong part.
+    ''' ';'. The label may not contain ';', or the id is read from the wrong part. A text value
+    ''' may, since a text control's label and id are read from the end.
     ''' "Null" is returned for Nothing or any unknown prefix, and the caller skips it.
     ''' </summary>
     Private Function returnCtlValue(ByVal ctl As Control) As String
@@ -600,11 +602,14 @@ Public Class frmEntryProtocol
             For Each cont As Control In Tab.Controls(i).Controls
                 ret = returnCtlValue(cont)
                 If ret <> "Null" Then
-                    fieldValue = ret.Split(";"c)(0)
-                    fieldName = ret.Split(";"c)(1)
+                    Dim parts As String() = ret.Split(";"c)
+                    Dim n As Integer = 3
+                    If cont.Name.Substring(0, 3) = "txt" Then n = parts.Length
+                    fieldValue = String.Join(";", parts, 0, n - 2)
+                    fieldName = parts(n - 2)
                     ' The third part is the field id. An id above 32767 overflows the Short
                     ' conversion and throws.
-                    fieldType = CType(ret.Split(";"c)(2), Short)
+                    fieldType = CType(parts(n - 1), Short)
                     Dim field As New clsProtocolFieldValue(fieldType, fieldName, fieldValue)
 
                     Me.oProtocoleValues.fieldsValues.Add(field)
