@@ -393,6 +393,8 @@ Public Class frmParamGPS
         oCurrentDevice = oDevice
         Try
             NmeaInterpreter1.Start(oDevice)
+            RemoveHandler oDevice.Connecting, AddressOf Device_Connecting
+            RemoveHandler oDevice.Connected, AddressOf Device_Connected
             AddHandler oDevice.Connecting, AddressOf Device_Connecting
             AddHandler oDevice.Connected, AddressOf Device_Connected
 
@@ -428,6 +430,8 @@ Public Class frmParamGPS
         If booOnCLose Then
             m_isGpsInterpreteurOpen = False
             StartButton.Enabled = True
+            ' A search still running enables Search itself when it completes.
+            SearchButton.Enabled = Not Devices.IsDetectionInProgress
             StopButton.Enabled = False
             StatusBar2.Text = "Disconnecting the GPS ..."
             blGpsON = False
@@ -507,9 +511,9 @@ Public Class frmParamGPS
             ' The track cut-off of 50 is a separate test from the 49 threshold used for the light.
             If oCurrentGpsPosition.dopH() <= 50 Then
 
-                Dim actdate = System.DateTime.Now
+                Dim actdate = System.DateTime.Now.ToUniversalTime()
                 ' The T and Z here are literal characters in the format string. The value comes
-                ' from DateTime.Now.
+                ' from DateTime.Now converted to UTC.
                 Dim dategps As String = actdate.ToString("yyyy-MM-ddTHH:mm:ssZ")
 
                 If frmUtilityTracks.Txt_TrackStatus.Text = "true" Then
