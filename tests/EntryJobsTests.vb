@@ -230,7 +230,7 @@ Public Class EntryJobsTests
             Tap(DefaultForm(Of frmEntryProtocol)().BtnSuivant)
             Dim sta As ClsStation = Stations("Mares").Single()
             Assert.Equal("Mare Neuve", sta.WhereSiteName)
-            Assert.Equal({45.2104183, 5.7321183, 215.5, 7}, {sta.WhereLat, sta.WhereLon, sta.WhereAlt, sta.WhereAccuracy}.Select(Function(d) d.Value))
+            Assert.Equal({45.2104183, 5.7321183, 215.5, 8.4}, {sta.WhereLat, sta.WhereLon, sta.WhereAlt, sta.WhereAccuracy}.Select(Function(d) d.Value))
         Finally
             CloseEntryScreens()
         End Try

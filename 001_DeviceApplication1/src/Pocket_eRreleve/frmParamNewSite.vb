@@ -22,9 +22,8 @@ Public Class frmParamNewSite
                 lblLongitude.Text = oCurrentGpsPosition.roundLongitude.ToString
                 lblAltitude.Text = oCurrentGpsPosition.roundAltitude.ToString
 
-                ' CInt rounds dopH to a whole number before the multiply, so a dopH of 1.6 becomes
-                ' 2 and the precision shown is 14.
-                lblPrecision.Text = Math.Round(7 * CInt(oCurrentGpsPosition.dopH), 3)
+                ' dopH keeps its fraction, so a dopH of 1.6 gives a precision of 11.2.
+                lblPrecision.Text = Math.Round(7 * CDbl(oCurrentGpsPosition.dopH), 3)
 
             Else
 
@@ -62,11 +61,13 @@ Public Class frmParamNewSite
 
             Dim filename As String = FormMain.NSDossier & frmEntryChoixSite.listSiteFileName
 
-            ' A failed save is only reported; the site stays in the list and the success message
-            ' still follows.
+            ' SaveListView reports a failed save and returns False; the site is then taken back out
+            ' of the list and the form stays open.
             Try
-                Fonctions.Save(filename, frmEntryChoixSite.lstViewSite) 'sauvegarde du lstsite
-
+                If Not Fonctions.SaveListView(filename, frmEntryChoixSite.lstViewSite) Then 'sauvegarde du lstsite
+                    RetirerSite(sToSave, frmEntryChoixSite.lstViewSite)
+                    Exit Sub
+                End If
 
             Catch ex As Exception
                 MsgBox(ex.Message, vbExclamation, "Pocket eRelevé")
@@ -88,6 +89,20 @@ Public Class frmParamNewSite
             Me.Hide()
         End Try
 
+    End Sub
+
+    Private Sub RetirerSite(ByVal sLigne As String, ByVal lv As ListView)
+        For i As Integer = lv.Items.Count - 1 To 0 Step -1
+            Dim sb As New System.Text.StringBuilder
+            For j As Integer = 0 To lv.Items(i).SubItems.Count - 1
+                If j > 0 Then sb.Append(";")
+                sb.Append(lv.Items(i).SubItems(j).Text)
+            Next
+            If sb.ToString() = sLigne Then
+                lv.Items.RemoveAt(i)
+                Exit Sub
+            End If
+        Next
     End Sub
 
     Private Sub Clavier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Clavier.Click
