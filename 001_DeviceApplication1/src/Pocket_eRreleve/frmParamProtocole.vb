@@ -7,9 +7,9 @@ Public Class frmParamProtocole
             ' Affecter les propriétés principales de l’objet openfiledialog 
             OpenFileDialog1.InitialDirectory = FormMain.NSDossier
             OpenFileDialog1.Filter = "Fichiers XML|*.XML"
-            OpenFileDialog1.ShowDialog()
+            Dim fichier As Object = ""
             'Récupération du nom du fichier choisi 
-            Dim fichier As Object = OpenFileDialog1.FileName
+            If OpenFileDialog1.ShowDialog() = DialogResult.OK Then fichier = OpenFileDialog1.FileName
             'Affichage du fichier choisi 
             If fichier <> "" Then
                 ' If FILE OPEN
@@ -28,12 +28,14 @@ Public Class frmParamProtocole
                     Dim node As XmlNode
                     Dim xmlNodeList As XmlNodeList = parentRoot.ChildNodes
                     ' Each child of the root gives its first attribute as one protocol name. A
-                    ' child without attributes, or a comment or text node, throws here, and the
-                    ' whole load falls to the Catch.
+                    ' comment or text node is skipped; a child element without attributes throws
+                    ' here, and the whole load falls to the Catch.
                     For Each node In xmlNodeList
                         'Récupération des différents noeuds contenus par la racine   
-                        strList = strList & node.Attributes.Item(0).Value & ";" 'Récupération des protocoles
-                        intCount = intCount + 1 'incrément du compteur
+                        If node.Attributes IsNot Nothing Then
+                            strList = strList & node.Attributes.Item(0).Value & ";" 'Récupération des protocoles
+                            intCount = intCount + 1 'incrément du compteur
+                        End If
                     Next
                     ' Names are joined with ";", so a name that itself contains ";" is split into
                     ' extra items and the last names are dropped.
