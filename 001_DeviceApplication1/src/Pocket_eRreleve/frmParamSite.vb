@@ -14,9 +14,9 @@ Public Class frmParamSite
             'Déclaration du filtre dans la Common Dialog 
             ' Affecter les propriétés principales de l’objet openfiledialog 
             OpenFileDialog1.Filter = "Fichiers texte|*.txt"
-            OpenFileDialog1.ShowDialog()
+            Dim fichier As Object = ""
             'Récupération du nom du fichier choisi 
-            Dim fichier As Object = OpenFileDialog1.FileName
+            If OpenFileDialog1.ShowDialog() = DialogResult.OK Then fichier = OpenFileDialog1.FileName
             'Affichage du fichier choisi 
             If fichier <> "" Then
 
