@@ -140,7 +140,7 @@ Public Class frmUtilityChronometer
         '========================
         'Reprise du chronomètre (valeur antérieure)
         '========================
-        If pct.Name <> "PctContinue" Then
+        If pct.Name <> "PctContinue" AndAlso Not Me.Timer.Enabled Then
             Me.Timer.Enabled = True
             ' Backdating the start keeps the Tick subtraction going from the stopped value:
             ' stopped at 00:01:30 and resumed at 10:00:00 gives 09:58:30.
@@ -161,7 +161,7 @@ Public Class frmUtilityChronometer
         Me.Timer.Enabled = False
         ' Only the display is zeroed; TempsEcouleplus keeps the last stopped value.
         lblChrono.Text = "00:00:00"
-        FormMain.chronoFonctionnel = True
+        FormMain.chronoFonctionnel = False
 
     End Sub
 
@@ -178,9 +178,9 @@ Public Class frmUtilityChronometer
         'Affichage SIP Clavier
         '========================
         ClSIP.ChangeState()
-        ' Any non-empty text is cleared whenever the keyboard ends up shown, typed comments
-        ' included.
-        If ClSIP.ipSIP.Enabled And (TxtCom.Text <> "") Then
+        ' Only the placeholder text is cleared when the keyboard ends up shown; typed comments
+        ' stay.
+        If ClSIP.ipSIP.Enabled And (TxtCom.Text = "Saisissez un commentaire ici" Or TxtCom.Text = "Put your comment here") Then
             TxtCom.Text = ""
         End If
         TxtCom.Focus()
@@ -210,6 +210,10 @@ Public Class frmUtilityChronometer
         Dim strData As String = ";"
 
         DateAjd = Now
+        If Timer.Enabled Then
+            TempsEcoule = DateTime.Now.Subtract(TempsDeDepart)
+            TempsEcouleplus = TempsEcoule
+        End If
         ' One record: date;start time;elapsed;comment. A semicolon in the comment adds a field.
         ' TempsEcoule equals the stopped value, and holds the running time when saved at exit.
         strData = DateAjd.ToShortDateString _
@@ -231,6 +235,7 @@ Public Class frmUtilityChronometer
 
         End If
         Timer.Enabled = False
+        FormMain.chronoFonctionnel = False
     End Sub
 
     Private Sub BtnRetourSaisie_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDataShow.Click
