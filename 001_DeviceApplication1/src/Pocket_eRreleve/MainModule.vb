@@ -86,10 +86,10 @@ Module MainModule
             Dim fSplashScreen As New FormSplash
             fSplashScreen.Show()
             'Wait 3 seconds
-            Dim t As TimeSpan = Now.TimeOfDay
+            Dim t As DateTime = Now
             ' Messages are pumped while waiting so the splash screen can paint during its 3
             ' seconds.
-            While Now.TimeOfDay.Subtract(t).Seconds < 3
+            While Now.Subtract(t).TotalSeconds < 3
                 Application.DoEvents()
             End While
 
