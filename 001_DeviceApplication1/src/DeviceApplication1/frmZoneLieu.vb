@@ -140,8 +140,9 @@ Public Class frmZoneLieu
     End Sub
 
     Private Sub btnBrowse_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
-        OpenFileDialog.ShowDialog()
-        txtFilename.Text = OpenFileDialog.FileName
+        If OpenFileDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            txtFilename.Text = OpenFileDialog.FileName
+        End If
     End Sub
 
     Private Sub btnLoad_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLoad.Click
