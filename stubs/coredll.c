@@ -43,13 +43,14 @@ static int read_text(const char *dir, const char *name, char *buf, size_t size)
     return n > 0;
 }
 
-int GetSystemPowerStatusEx(SYSTEM_POWER_STATUS_EX *status)
+int GetSystemPowerStatusEx(SYSTEM_POWER_STATUS_EX *status, int fUpdate)
 {
     DIR *d;
     struct dirent *e;
     char type[32], value[32];
     int battery = -1, ac = -1, charging = 0, n;
 
+    (void)fUpdate; /* every call reads the values afresh */
     if (!status) return 0;
     memset(status, 0, sizeof *status);
     d = opendir(power_dir());

@@ -4,7 +4,7 @@ Public Class frmEntryFin
   Public formPrecedent As String
   Dim rm As New System.Resources.ResourceManager(GetType(frmEntryFin))
 
-  Private Declare Function GetSystemPowerStatusEx Lib "Coredll.dll" (ByRef pstatus As SYSTEM_POWER_STATUS_EX) As Boolean
+  Private Declare Function GetSystemPowerStatusEx Lib "Coredll.dll" (ByRef pstatus As SYSTEM_POWER_STATUS_EX, ByVal fUpdate As Boolean) As Boolean
   Const ACLineStatus_Offline As Integer = &H0
   Const ACLineStatus_Online As Integer = &H1
   Const ACLineStatus_UnknownStatus As Integer = &HFF
@@ -69,7 +69,7 @@ Public Class frmEntryFin
 
     Dim batstatus As SYSTEM_POWER_STATUS_EX
     Dim ret As Boolean
-    ret = GetSystemPowerStatusEx(batstatus)
+    ret = GetSystemPowerStatusEx(batstatus, True)
     ' If the call fails, the box keeps the last level shown.
     If ret = True Then
       Try

@@ -10,7 +10,7 @@ Public Class frmEntryFin
     Dim rm As Resources.ResourceManager = New Resources.ResourceManager(GetType(frmEntryFin))
 
     Private Declare Function GetSystemPowerStatusEx Lib "Coredll.dll" _
-        (ByRef pstatus As SYSTEM_POWER_STATUS_EX) As Boolean
+        (ByRef pstatus As SYSTEM_POWER_STATUS_EX, ByVal fUpdate As Boolean) As Boolean
 
     ''' <summary>
     ''' Field order and sizes must match the native SYSTEM_POWER_STATUS_EX passed ByRef. Reordering
@@ -90,7 +90,7 @@ Public Class frmEntryFin
 
         ' The battery text is only updated when the native call succeeds. On failure the previous
         ' text stays.
-        If GetSystemPowerStatusEx(PowerStatusEx) = True Then
+        If GetSystemPowerStatusEx(PowerStatusEx, True) = True Then
             ' The timer keeps ticking, so a repeated failure here raises a message box on every
             ' tick.
             Try
