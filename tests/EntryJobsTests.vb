@@ -83,6 +83,7 @@ Public Class EntryJobsTests
                                      Field(Of CtlFieldInteger)("numProt1").TxtValue.Text = "3"
                                      Field(Of CtlFieldList)("lstProtValeurVar2").CmbValue.SelectedItem = "Catiche"
                                      Tap(Field(Of CtlFieldBoolean)("bolProtIndice frais").BtnTrue)
+                                     Field(Of CtlFieldText)("txtProtValeurVar4").TxtValue.Text = "sous le pont; rive gauche"
                                      Tap(entry.BtnSuivant)
                                      Assert.True(fin.Visible)
                                      Tap(fin.btnNvValeur)
@@ -92,7 +93,7 @@ Public Class EntryJobsTests
             Dim sta As ClsStation = Stations("Loutre").Single()
             Assert.Equal("WPT1", sta.WhereName)
             Assert.Equal({45.2104183, 5.7321183, 215.5, 8.4}, {sta.WhereLat, sta.WhereLon, sta.WhereAlt, sta.WhereAccuracy}.Select(Function(d) d.Value))
-            Assert.Equal({"3", "Catiche", "True", ""}, {1S, 2S, 3S, 4S}.Select(Function(id) Values(sta.WhatLst(0))(id)))
+            Assert.Equal({"3", "Catiche", "True", "sous le pont; rive gauche"}, {1S, 2S, 3S, 4S}.Select(Function(id) Values(sta.WhatLst(0))(id)))
             Assert.Equal({"1", "Épreinte", "False"}, {1S, 2S, 3S}.Select(Function(id) Values(sta.WhatLst(1))(id)))
 
             Tap(fin.btnRetour)
@@ -104,6 +105,12 @@ Public Class EntryJobsTests
                                                    Tap(fin.btnNvLieu)
                                                End Sub)))
             Assert.Equal("", DefaultForm(Of frmEntryGPS)().txt_wptName.Text)
+            ' A weak fix (DOP 50 or more) is no position: Next asks before going on without one.
+            Assert.Single(Dialogs(Sub() WithFix(Sub()
+                                                    oCurrentGpsPosition.dopH = 60
+                                                    Tap(DefaultForm(Of frmEntryGPS)().btnSuivant)
+                                                End Sub)))
+            Assert.True(DefaultForm(Of frmEntryGPS)().Visible)
         Finally
             CloseEntryScreens()
         End Try
