@@ -51,14 +51,6 @@ Public Class frmExport
 
     End Function
 
-    Private Function Echapper(ByVal valeur As Object) As String
-        Dim s As String = Convert.ToString(valeur)
-        s = s.Replace("&", "&amp;")
-        s = s.Replace("<", "&lt;")
-        s = s.Replace(">", "&gt;")
-        Return s
-    End Function
-
     Private Sub btnSauverXML_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSauverXML.Click
         Dim s_contenu As String
         s_contenu = ""
@@ -84,9 +76,9 @@ Public Class frmExport
             frmTable.mdatasource.Rows(i)(8) = Replace(frmTable.mdatasource.Rows(i)(8), ",", ".")
             s_contenu = s_contenu & "<OBSERVATION>" & vbNewLine
             s_contenu = s_contenu & "    " & "<WHEN>" & vbNewLine
-            s_contenu = s_contenu & "         " & "<DATE>" & Echapper(frmTable.mdatasource.Rows(i)(0)) & "</DATE>" & vbNewLine
+            s_contenu = s_contenu & "         " & "<DATE>" & frmTable.mdatasource.Rows(i)(0) & "</DATE>" & vbNewLine
             s_contenu = s_contenu & "    " & "</WHEN>" & vbNewLine
-            s_contenu = s_contenu & "    " & "<ESPECE>" & Echapper(frmTable.mdatasource.Rows(i)(1)) & "</ESPECE>" & vbNewLine
+            s_contenu = s_contenu & "    " & "<ESPECE>" & frmTable.EchapperXml(frmTable.mdatasource.Rows(i)(1)) & "</ESPECE>" & vbNewLine
             s_contenu = s_contenu & "    " & "<NOMBRE>" & frmTable.mdatasource.Rows(i)(2) & "</NOMBRE>" & vbNewLine
             s_contenu = s_contenu & "    " & "<INDICE_ABONDANCE>" & frmTable.mdatasource.Rows(i)(3) & "</INDICE_ABONDANCE>" & vbNewLine
             s_contenu = s_contenu & "    " & "<WHERE>" & vbNewLine
@@ -95,10 +87,10 @@ Public Class frmExport
             s_contenu = s_contenu & "        " & "<ALTITUDE>" & frmTable.mdatasource.Rows(i)(6) & "</ALTITUDE>" & vbNewLine
             s_contenu = s_contenu & "        " & "<DOP>" & frmTable.mdatasource.Rows(i)(7) & "</DOP>" & vbNewLine
             s_contenu = s_contenu & "        " & "<PRECISION>" & frmTable.mdatasource.Rows(i)(8) & "</PRECISION>" & vbNewLine
-            s_contenu = s_contenu & "        " & "<ZONE>" & Echapper(frmTable.mdatasource.Rows(i)(9)) & "</ZONE>" & vbNewLine
-            s_contenu = s_contenu & "        " & "<DESCRIPTION>" & Echapper(frmTable.mdatasource.Rows(i)(10)) & "</DESCRIPTION>" & vbNewLine
+            s_contenu = s_contenu & "        " & "<ZONE>" & frmTable.EchapperXml(frmTable.mdatasource.Rows(i)(9)) & "</ZONE>" & vbNewLine
+            s_contenu = s_contenu & "        " & "<DESCRIPTION>" & frmTable.EchapperXml(frmTable.mdatasource.Rows(i)(10)) & "</DESCRIPTION>" & vbNewLine
             s_contenu = s_contenu & "    " & "</WHERE>" & vbNewLine
-            s_contenu = s_contenu & "    " & "<OBSERVATEUR>" & Echapper(frmTable.mdatasource.Rows(i)(11)) & "</OBSERVATEUR>" & vbNewLine
+            s_contenu = s_contenu & "    " & "<OBSERVATEUR>" & frmTable.EchapperXml(frmTable.mdatasource.Rows(i)(11)) & "</OBSERVATEUR>" & vbNewLine
             s_contenu = s_contenu & "</OBSERVATION>" & vbNewLine
         Next
 
@@ -138,7 +130,7 @@ Public Class frmExport
             ' and LONGITUDE in the XML export.
             s_contenu = s_contenu & "<trkpt lat=" & Chr(34) & frmTable.mdatasource.Rows(i)(5) & Chr(34) & "  lon=" & Chr(34) & frmTable.mdatasource.Rows(i)(4) & Chr(34) & " > " & vbNewLine
             s_contenu = s_contenu & "<ele>" & frmTable.mdatasource.Rows(i)(6) & "</ele>" & vbNewLine
-            s_contenu = s_contenu & "  <name>" & Echapper(frmTable.mdatasource.Rows(i)(1)) & "</name>" & vbNewLine
+            s_contenu = s_contenu & "  <name>" & frmTable.EchapperXml(frmTable.mdatasource.Rows(i)(1)) & "</name>" & vbNewLine
             s_contenu = s_contenu & "</trkpt>" & vbNewLine
         Next
 
@@ -186,7 +178,7 @@ Public Class frmExport
             frmTable.mdatasource.Rows(i)(7) = Replace(frmTable.mdatasource.Rows(i)(7), ",", ".")
             frmTable.mdatasource.Rows(i)(8) = Replace(frmTable.mdatasource.Rows(i)(8), ",", ".")
 
-            s_especes = Echapper(frmTable.mdatasource.Rows(i)(1)) 'especes
+            s_especes = frmTable.EchapperXml(frmTable.mdatasource.Rows(i)(1)) 'especes
             nombre = frmTable.mdatasource.Rows(i)(2) ' nombre 
             indice_abond = frmTable.mdatasource.Rows(i)(3) ' abondance 
             lon = frmTable.mdatasource.Rows(i)(4)  ' longitude
@@ -194,7 +186,7 @@ Public Class frmExport
             alt = frmTable.mdatasource.Rows(i)(6) ' altitude
             hdop = frmTable.mdatasource.Rows(i)(7)
             pnt_coordinates = frmTable.mdatasource.Rows(i)(10)
-            observateur = Echapper(frmTable.mdatasource.Rows(i)(11)) ' observateur
+            observateur = frmTable.EchapperXml(frmTable.mdatasource.Rows(i)(11)) ' observateur
 
             s_contenu = s_contenu & "  " & "<Placemark>" & vbNewLine
             s_contenu = s_contenu & "    " & "<name>" & s_especes & "</name>" & vbNewLine

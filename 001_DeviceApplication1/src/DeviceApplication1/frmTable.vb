@@ -244,16 +244,16 @@ Public Class frmTable
             ' here.
             DataOBS += "         <DATE>" & mdatasource.Rows.Item(iPosX)(0) & "</DATE>" & EndLine
             DataOBS += "    </WHEN>" & EndLine
-            DataOBS += "    <ESPECE>" & EchapperXml(Convert.ToString(mdatasource.Rows.Item(iPosX)(1))) & "</ESPECE>" & EndLine
+            DataOBS += "    <ESPECE>" & EchapperXml(mdatasource.Rows.Item(iPosX)(1)) & "</ESPECE>" & EndLine
             DataOBS += "    <NOMBRE>" & mdatasource.Rows.Item(iPosX)(2) & "</NOMBRE>" & EndLine
             DataOBS += "    <WHERE>" & EndLine
             DataOBS += "        <LONGITUDE>" & mdatasource.Rows.Item(iPosX)(3) & "</LONGITUDE>" & EndLine
             DataOBS += "        <LATITUDE>" & mdatasource.Rows.Item(iPosX)(4) & "</LATITUDE>" & EndLine
             DataOBS += "        <DOP>" & mdatasource.Rows.Item(iPosX)(5) & "</DOP>" & EndLine
             DataOBS += "        <PRECISION>" & mdatasource.Rows.Item(iPosX)(6) & "</PRECISION>" & EndLine
-            DataOBS += "        <ZONE>" & EchapperXml(Convert.ToString(mdatasource.Rows.Item(iPosX)(7))) & "</ZONE>" & EndLine
+            DataOBS += "        <ZONE>" & EchapperXml(mdatasource.Rows.Item(iPosX)(7)) & "</ZONE>" & EndLine
             DataOBS += "    </WHERE>" & EndLine
-            DataOBS += "    <OBSERVATEUR>" & EchapperXml(Convert.ToString(mdatasource.Rows.Item(iPosX)(8))) & "</OBSERVATEUR>" & EndLine
+            DataOBS += "    <OBSERVATEUR>" & EchapperXml(mdatasource.Rows.Item(iPosX)(8)) & "</OBSERVATEUR>" & EndLine
             DataOBS += "</OBSERVATION>" & EndLine
 
         Next iPosX
@@ -367,11 +367,11 @@ Public Class frmTable
 
 
     ''' <summary>
-    ''' Returns the text with the XML special characters replaced by entities.
+    ''' Returns the value as text with the XML special characters replaced by entities; an empty
+    ''' cell gives "". frmExport writes its files with it too.
     ''' </summary>
-    Private Function EchapperXml(ByVal wTexte As String) As String
-        If wTexte Is Nothing Then Return ""
-        Return wTexte.Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;")
+    Friend Function EchapperXml(ByVal valeur As Object) As String
+        Return Convert.ToString(valeur).Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;")
     End Function
 
     Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox2.TextChanged
