@@ -56,6 +56,7 @@ Public Class frmParamNewSite
             & ";" & ClsFunctions.ChangeDecimalSeparator(lblLongitude.Text, ".", SeparateurDecimal) & ";" & lblAltitude.Text & ";" & ClsFunctions.ChangeDecimalSeparator(lblPrecision.Text, ".", SeparateurDecimal)
 
             Fonctions.PutDataIntoListView(sToSave, frmEntryChoixSite.lstViewSite)
+            Dim oNewSite As ListViewItem = frmEntryChoixSite.lstViewSite.Items(frmEntryChoixSite.lstViewSite.Items.Count - 1)
 
             Fonctions.ArrangeListView(frmEntryChoixSite.lstViewSite, 1)
 
@@ -65,7 +66,7 @@ Public Class frmParamNewSite
             ' of the list and the form stays open.
             Try
                 If Not Fonctions.SaveListView(filename, frmEntryChoixSite.lstViewSite) Then 'sauvegarde du lstsite
-                    RetirerSite(sToSave, frmEntryChoixSite.lstViewSite)
+                    frmEntryChoixSite.lstViewSite.Items.Remove(oNewSite)
                     Exit Sub
                 End If
 
@@ -89,20 +90,6 @@ Public Class frmParamNewSite
             Me.Hide()
         End Try
 
-    End Sub
-
-    Private Sub RetirerSite(ByVal sLigne As String, ByVal lv As ListView)
-        For i As Integer = lv.Items.Count - 1 To 0 Step -1
-            Dim sb As New System.Text.StringBuilder
-            For j As Integer = 0 To lv.Items(i).SubItems.Count - 1
-                If j > 0 Then sb.Append(";")
-                sb.Append(lv.Items(i).SubItems(j).Text)
-            Next
-            If sb.ToString() = sLigne Then
-                lv.Items.RemoveAt(i)
-                Exit Sub
-            End If
-        Next
     End Sub
 
     Private Sub Clavier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Clavier.Click
