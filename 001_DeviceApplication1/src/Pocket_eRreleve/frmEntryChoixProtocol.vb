@@ -138,10 +138,7 @@ Public Class frmEntryChoixProtocol
     If IsNothing(oProtocolsCurrentListObs) Then
       oProtocolsCurrentListObs = New Hashtable
     End If
-    Dim oSelProt As clsProtocol = CType(olistProtocoles.Protocols.Item(m_selectedProtocolId), clsProtocol)
-    m_ProtocolName = oSelProt.getName()
-    m_protId = oSelProt.protocolDisplayName
-    m_protNbFields = CType(oSelProt.fieldsInfos.Item(0), clsFieldsInfo).fieldsNumber
+    KeepSelectedProtocol()
     ' This sets multiSpecies for the default selection, because no click has happened yet.
     m_multiSpecies = CType(olistProtocoles.Protocols.Item(m_selectedProtocolId), clsProtocol).multiSpecies
 
@@ -239,10 +236,17 @@ Public Class frmEntryChoixProtocol
     ' to look up the protocol table.
     m_selectedProtocolId = myName.Substring(3, myName.Length - 3)
     m_multiSpecies = CType(olistProtocoles.Protocols.Item(m_selectedProtocolId), clsProtocol).multiSpecies
-    Dim oClickProt As clsProtocol = CType(olistProtocoles.Protocols.Item(m_selectedProtocolId), clsProtocol)
-    m_ProtocolName = oClickProt.getName()
-    m_protId = oClickProt.protocolDisplayName
-    m_protNbFields = CType(oClickProt.fieldsInfos.Item(0), clsFieldsInfo).fieldsNumber
+    KeepSelectedProtocol()
+  End Sub
+
+  ''' <summary>
+  ''' ProtocolName, ProtocolId and ProtocolNbFields follow the selected protocol.
+  ''' </summary>
+  Private Sub KeepSelectedProtocol()
+    Dim oProt As clsProtocol = CType(olistProtocoles.Protocols.Item(m_selectedProtocolId), clsProtocol)
+    m_ProtocolName = oProt.getName()
+    m_protId = oProt.protocolDisplayName
+    m_protNbFields = CType(oProt.fieldsInfos.Item(0), clsFieldsInfo).fieldsNumber
   End Sub
 
   Private Sub frmEntryChoixProtocol_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
