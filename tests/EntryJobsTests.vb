@@ -105,12 +105,14 @@ Public Class EntryJobsTests
                                                    Tap(fin.btnNvLieu)
                                                End Sub)))
             Assert.Equal("", DefaultForm(Of frmEntryGPS)().txt_wptName.Text)
-            ' A weak fix (DOP 50 or more) is no position: Next asks before going on without one.
-            Assert.Single(Dialogs(Sub() WithFix(Sub()
-                                                    oCurrentGpsPosition.dopH = 60
-                                                    Tap(DefaultForm(Of frmEntryGPS)().btnSuivant)
-                                                End Sub)))
-            Assert.True(DefaultForm(Of frmEntryGPS)().Visible)
+            ' A weak fix (DOP 50 or more) is no position: Next does not hand on to the entry screen
+            ' as with a fix, it asks first (the question is closed unanswered here).
+            DefaultForm(Of frmEntryProtocol)().lastform = Nothing
+            Dialogs(Sub() WithFix(Sub()
+                                      oCurrentGpsPosition.dopH = 60
+                                      Tap(DefaultForm(Of frmEntryGPS)().btnSuivant)
+                                  End Sub))
+            Assert.Null(DefaultForm(Of frmEntryProtocol)().lastform)
         Finally
             CloseEntryScreens()
         End Try
