@@ -103,6 +103,25 @@ Public Class SettingsUtilityTests
     End Sub
 
     <Fact>
+    Public Sub WhileRecordingTheBatteryBoxKeepsTheDeviceAwake()
+        Dim tracks As frmUtilityTracks = DefaultForm(Of frmUtilityTracks)()
+        Dim gps As frmParamGPS = DefaultForm(Of frmParamGPS)()
+        Dim timeouts As String = "System\CurrentControlSet\Control\Power\Timeouts"
+        Microsoft.Win32.Registry.LocalMachine.CreateSubKey(timeouts).Close()
+        gps.blGpsON = True
+        Try
+            Tap(tracks.BtnStopSaveTrack)
+            Tap(tracks.chbBatteryIddle)
+            Assert.Equal(0, Microsoft.Win32.Registry.LocalMachine.OpenSubKey(timeouts).GetValue("BattSuspendTimeout"))
+            Tap(tracks.BtnStopSaveTrack)
+            Assert.Equal(120, Microsoft.Win32.Registry.LocalMachine.OpenSubKey(timeouts).GetValue("BattSuspendTimeout"))
+        Finally
+            gps.blGpsON = False
+            Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree(timeouts)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TheChronometerRunsFromStartToStopAndOnlyThenTheExitAsks()
         Dim chrono As frmUtilityChronometer = DefaultForm(Of frmUtilityChronometer)()
         chrono.Show()

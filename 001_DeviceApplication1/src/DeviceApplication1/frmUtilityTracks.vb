@@ -66,11 +66,12 @@ Public Class frmUtilityTracks
 
     Private Sub chbBatteryIddle_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chbBatteryIddle.Click
 
-        ' A click never toggles freely: the box is reset from the recording state each time.
+        ' A click never toggles freely: the box is reset from the recording state each time, as
+        ' the record button sets it (no sleep while recording).
         If Txt_TrackStatus.Text = "true" Then
-            TurnAutomaticPowerOff(True)
-        Else
             TurnAutomaticPowerOff(False)
+        Else
+            TurnAutomaticPowerOff(True)
         End If
 
     End Sub
