@@ -77,6 +77,18 @@ Public Class DataJobsTests
     End Sub
 
     <Fact>
+    Public Sub TemplatesNumberEachObservationMatchFieldIdsAndDropOneThatCannotBeRead()
+        Dim loutre As clsProtocol = New clsProtocolesList(Path.Combine(DataSource, "XML_ProtocolDef.xml")).Protocols("Loutre")
+        Dim lines As String() = CType(loutre.exports.Single().template, ClsPrExpTemplateCsv).defaultExportAsString(LoutreList(), False).Split({vbCrLf}, StringSplitOptions.None)
+        Assert.Contains(";;2;Épreinte;Épreinte;True;09:12:01;sous le pont;", lines(1))
+
+        Dim counted As New ClsPrExpTemplateCsv("<templateCsv><fields>OBSCOUNT;;N|WHERE;WPT;WPT</fields></templateCsv>")
+        Assert.Equal({"N;WPT", "1;PONT1", "2;PONT1", "3;GUE2", ""}, counted.exportAsString(LoutreList(), False).Split({vbCrLf}, StringSplitOptions.None))
+
+        Assert.Null(New ClsPrExport("<export name=""x"" format=""csv""><templateCsv><fields>WHATOBS;2;T</fields><conversions><conversion field=""2"">a;b</conversion><conversion field=""2"">c;d</conversion></conversions></templateCsv></export>").template)
+    End Sub
+
+    <Fact>
     Public Sub AMultispeciesProtocolShowsAndExportsTheTaxonOfEachObservation()
         NewDataFolder()
         Dim faune As New ClsListObservations

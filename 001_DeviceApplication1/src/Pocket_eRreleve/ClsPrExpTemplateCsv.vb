@@ -13,8 +13,7 @@ Public Class ClsPrExpTemplateCsv
     Private _convValue As Hashtable
 
     ''' <summary>
-    ''' Any parse error is swallowed and stops reading. Later parts, including the conversion table,
-    ''' can then stay Nothing.
+    ''' Any parse error is passed on to the caller, so no half-read template is kept.
     ''' </summary>
     Public Sub New(ByVal XMLData As String)
         Try
@@ -36,7 +35,7 @@ Public Class ClsPrExpTemplateCsv
             Dim strSplCel As String = oXmlNode.InnerText
             ' One row per cell, three columns each. "WHEN;DATE;Date|WHERE;LAT;Lat" gives
             ' ("WHEN","DATE","Date") and ("WHERE","LAT","Lat"). A cell with fewer than three parts
-            ' throws and ends parsing.
+            ' throws.
             Dim arrCel As String() = strSplCel.Split(New [Char]() {"|"c})
 
             ' --------------------------------------------------------
@@ -76,12 +75,13 @@ Public Class ClsPrExpTemplateCsv
                     strConv(iCompt, 0) = arrConv(iCompt).Split(New [Char]() {";"c})(0)
                     strConv(iCompt, 1) = arrConv(iCompt).Split(New [Char]() {";"c})(1)
                 Next
-                ' A second table for the same field id throws here and silently ends parsing.
+                ' A second table for the same field id throws here.
                 Me._convValue.Add(key, strConv)
             Next
 
 
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
@@ -99,7 +99,7 @@ Public Class ClsPrExpTemplateCsv
         If booIsMultiSp Then
             strDataExport = strDataExport & "ID_TAXON;TAXON;ID_QUALITY;PHOTO;"
         End If
-        ' The header shows column 1 of each cell, while the data below is matched on column 0.
+        ' The header shows column 1 of each cell, the field id that the data below is matched on.
         For iCpt = 0 To Me._cellFormat.GetLength(0) - 1
             strDataExport = strDataExport & Me._cellFormat(iCpt, 1).ToString & ";"
         Next
@@ -137,7 +137,7 @@ Public Class ClsPrExpTemplateCsv
                         For Each oProtoField As clsProtocolFieldValue In oWhat.fieldsList
                             ' Every field with this id is appended with no separator. With none,
                             ' the cell is empty, but the ";" still keeps the column count.
-                            If oProtoField.fieldId = Me.cellFormat(iCpt, 0) Then
+                            If CStr(oProtoField.fieldId) = Me.cellFormat(iCpt, 1) Then
                                 strWhatData = strWhatData & oProtoField.fieldValue
                             End If
                         Next
@@ -223,11 +223,11 @@ Public Class ClsPrExpTemplateCsv
 
                     Next
 
-                Next
+                    ' Counted per observation line. With stations of 2, 0 and 1 observations,
+                    ' OBSCOUNT reads 1, 2, then 3.
+                    iCountObs = iCountObs + 1
 
-                ' Counted per station, not per observation. With stations of 2, 0 and 1
-                ' observations, OBSCOUNT reads 1, 1, then 3.
-                iCountObs = iCountObs + 1
+                Next
 
             Next
 

@@ -40,7 +40,9 @@ Public Class frmDataObsExport
                 Next
 
                 For Each oExport As ClsPrExport In exports
-                    Select Case oExport.template.GetType().Name
+                    ' TypeName gives "Nothing" for an export whose template could not be read, so it
+                    ' gets no button.
+                    Select Case TypeName(oExport.template)
                         Case "ClsPrExpTemplateCsv"
                             addNewExportBtn(numBtnExport, "csv", oExport.name)
                     End Select
