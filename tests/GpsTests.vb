@@ -43,6 +43,19 @@ Public Class GpsTests
     End Sub
 
     <Fact>
+    Public Sub TheDeviceTestScreenReadsTheDeviceItIsGiven()
+        Dim screen As New DeviceTestOutils(New GeoFramework.Gps.IO.NmeaFileDevice(NmeaFile))
+        Try
+            WaitFor(Function() Find(Of Windows.Forms.Label)(screen, "Altitude").Text <> "...")
+            Assert.StartsWith("215", Find(Of Windows.Forms.Label)(screen, "Altitude").Text)
+        Finally
+            screen.NmeaInterpreter1.Stop()
+            Windows.Forms.Application.DoEvents()
+            screen.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TheCompassShowsTheBearingRead()
         Dim gps As frmParamGPS = StartGps()
         Try

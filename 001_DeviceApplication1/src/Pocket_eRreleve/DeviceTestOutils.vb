@@ -6,11 +6,11 @@ Namespace Pocket_eRreleve
 ''' </summary>
 Public Class DeviceTestOutils
     ''' <summary>
-    ''' Passed to the interpreter's Start at the end of the constructor, so its value at that moment
-    ''' is the device that gets used.
+    ''' The device handed to the constructor, passed to the interpreter's Start at its end.
     ''' </summary>
     Public oCurrentDevice As GeoFramework.Gps.IO.Device
-    Public Sub New()
+    Public Sub New(ByVal oDevice As GeoFramework.Gps.IO.Device)
+        oCurrentDevice = oDevice
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
         ' The form is shown and pending messages are pumped before the interpreter starts, so the
