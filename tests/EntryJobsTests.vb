@@ -257,6 +257,28 @@ Public Class EntryJobsTests
     End Sub
 
     <Fact>
+    Public Sub ANumberFieldKeepsTheFractionOfItsDefaultAndBoundsAndMayHaveNoDefault()
+        CloseEntryScreens()
+        Dim folder As String = NewDataFolder()
+        File.WriteAllText(folder & "XML_ProtocolDef.xml", File.ReadAllText(folder & "XML_ProtocolDef.xml").Replace("<max_bound>99</max_bound><precision>0</precision></constraints>" & vbLf & "        <default_value lastvalue=""False"">1<", "<max_bound>9.5</max_bound><precision>1</precision></constraints>" & vbLf & "        <default_value lastvalue=""False"">2.5<"))
+        Dim chooser As frmEntryChoixProtocol = DefaultForm(Of frmEntryChoixProtocol)()
+        chooser.olistProtocoles = New clsProtocolesList(folder & "XML_ProtocolDef.xml")
+        chooser.selectedProtocolId = "Loutre"
+        chooser.multiSpecies = False
+        Try
+            Assert.Empty(Dialogs(Sub() DefaultForm(Of frmEntryProtocol)().Show()))
+            Dim nombre As CtlFieldInteger = Field(Of CtlFieldInteger)("numProt1")
+            Assert.Equal("2,5", nombre.TxtValue.Text)
+            nombre.TxtValue.Text = "9"
+            Tap(nombre.BtnPlus1)
+            Assert.Equal("9", nombre.TxtValue.Text)
+        Finally
+            CloseEntryScreens()
+        End Try
+        Assert.Null(New clsFieldNumeric("<field_numeric id=""1""><default_value/></field_numeric>").default_value)
+    End Sub
+
+    <Fact>
     Public Sub AFieldMarkedLastValueKeepsItsValueForTheNextObservationTheOthersTakeTheirDefault()
         CloseEntryScreens()
         Dim folder As String = NewDataFolder()

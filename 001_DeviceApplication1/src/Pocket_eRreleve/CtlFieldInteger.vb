@@ -1,7 +1,7 @@
 Namespace Pocket_eRreleve
 Public Class CtlFieldInteger
-    Private m_min As Nullable(Of Integer)
-    Private m_max As Nullable(Of Integer)
+    Private m_min As Nullable(Of Decimal)
+    Private m_max As Nullable(Of Decimal)
 
     ''' <summary>
     ''' Resets empty or unparsable text to 0, so later CInt calls in the step handlers cannot throw.
@@ -116,13 +116,13 @@ Public Class CtlFieldInteger
             _lastValue = value
         End Set
     End Property
-    Public WriteOnly Property min() As Nullable(Of Integer)
-        Set(ByVal value As Nullable(Of Integer))
+    Public WriteOnly Property min() As Nullable(Of Decimal)
+        Set(ByVal value As Nullable(Of Decimal))
             m_min = value
         End Set
     End Property
-    Public WriteOnly Property max() As Nullable(Of Integer)
-        Set(ByVal value As Nullable(Of Integer))
+    Public WriteOnly Property max() As Nullable(Of Decimal)
+        Set(ByVal value As Nullable(Of Decimal))
             m_max = value
         End Set
     End Property

@@ -8,9 +8,9 @@ Namespace Pocket_eRreleve
 Public Class clsFieldNumeric : Inherits ClsFieldsGenerique
 
     Private m_unit As String
-    Private m_default_value As Integer? ' valeur par defaut 
-    Private m_maxBound As Integer? 'valeur maximun
-    Private m_minBound As Integer? 'valeur  minimun
+    Private m_default_value As Decimal? ' valeur par defaut 
+    Private m_maxBound As Decimal? 'valeur maximun
+    Private m_minBound As Decimal? 'valeur  minimun
     Private m_precision As Integer 'nombre de chiffres apres la virgule
     Sub New(ByVal XMLData As String)
         Try
@@ -66,7 +66,7 @@ Public Class clsFieldNumeric : Inherits ClsFieldsGenerique
                 ' An empty max_bound element means no bound, the same as a missing one.
                 Me.m_maxBound = Nothing
             Else
-                Me.m_maxBound = CInt(xNoeud.InnerText)
+                Me.m_maxBound = Decimal.Parse(Replace(xNoeud.InnerText, ",", "."), System.Globalization.CultureInfo.InvariantCulture)
             End If
 
             'recuperation de la limite minimum
@@ -77,7 +77,7 @@ Public Class clsFieldNumeric : Inherits ClsFieldsGenerique
                 ' An empty min_bound element means no bound, the same as a missing one.
                 Me.m_minBound = Nothing
             Else
-                Me.m_minBound = CInt(xNoeud.InnerText)
+                Me.m_minBound = Decimal.Parse(Replace(xNoeud.InnerText, ",", "."), System.Globalization.CultureInfo.InvariantCulture)
             End If
 
             'recuperation de la contrainte de precision
@@ -116,9 +116,8 @@ Public Class clsFieldNumeric : Inherits ClsFieldsGenerique
             ElseIf xNoeud.InnerText = "" Then
                 Me.m_default_value = Nothing
             Else
-                ' The default is held as a whole number, and CInt rounds any fraction instead of
-                ' rejecting it.
-                Dim value = CInt(xNoeud.InnerText)
+                ' Read as "2.5" or "2,5" whatever the device language, keeping any fraction.
+                Dim value = Decimal.Parse(Replace(xNoeud.InnerText, ",", "."), System.Globalization.CultureInfo.InvariantCulture)
                 Me.m_default_value = value
                 ' on teste si il y a un attribut lastvalue
                 Dim xAttr_lastvalue = xNoeud.Attributes("lastvalue")
@@ -140,22 +139,21 @@ Public Class clsFieldNumeric : Inherits ClsFieldsGenerique
         End Get
     End Property
 
-    Public ReadOnly Property default_value() As Integer
+    Public ReadOnly Property default_value() As Decimal?
         Get
-            ' Read this only when a default exists. Converting an empty Integer? to Integer throws
-            ' InvalidOperationException.
+            ' Nothing when the field has no default.
             Return m_default_value
         End Get
     End Property
 
-    Public ReadOnly Property maxBound() As Integer?
+    Public ReadOnly Property maxBound() As Decimal?
         Get
             Return m_maxBound
         End Get
 
     End Property
 
-    Public ReadOnly Property minBound() As Integer?
+    Public ReadOnly Property minBound() As Decimal?
         Get
             Return m_minBound
         End Get

@@ -93,7 +93,7 @@ Public Class frmEntryProtocol
                         ' The text box is prefilled from the protocol's own default (the last
                         ' argument). The collected-or-default value becomes the control's
                         ' defaultValue.
-                        Me.ajoutControlsChampsTypeEntier(numElt.fieldId, numElt.FieldDisplayLabel, numElt.unit, pos, tabPos, CType(i, Short), CType(numElt.maxBound, Nullable(Of Integer)), CType(numElt.minBound, Nullable(Of Integer)), defaultValue, numElt.lastValue, defaultunk_value)
+                        Me.ajoutControlsChampsTypeEntier(numElt.fieldId, numElt.FieldDisplayLabel, numElt.unit, pos, tabPos, CType(i, Short), numElt.maxBound, numElt.minBound, defaultValue, numElt.lastValue, defaultunk_value)
                         i += 1
 
                     Case Is = "clsFieldBoolean"
@@ -266,7 +266,7 @@ Public Class frmEntryProtocol
         End If
     End Function
 
-    Public Sub ajoutControlsChampsTypeEntier(ByVal intIdVariable As Integer, ByVal strNomVariable As String, ByVal strUnit As String, ByVal numOnglet As Short, ByVal fieldPosition As Short, ByVal numControl As Short, ByVal max As Nullable(Of Integer), ByVal min As Nullable(Of Integer), ByVal defautvalue As String, ByVal lastValue As Boolean, Optional ByVal value As String = "")
+    Public Sub ajoutControlsChampsTypeEntier(ByVal intIdVariable As Integer, ByVal strNomVariable As String, ByVal strUnit As String, ByVal numOnglet As Short, ByVal fieldPosition As Short, ByVal numControl As Short, ByVal max As Nullable(Of Decimal), ByVal min As Nullable(Of Decimal), ByVal defautvalue As String, ByVal lastValue As Boolean, Optional ByVal value As String = "")
         Try
             Dim intCtl As New CtlFieldInteger
             intCtl.max = max
