@@ -35,14 +35,13 @@ Public Class frmEntryChoixProtocol
     End Set
   End Property
   'returns and sets Id of selected protocol
-  Property ProtocolId() As Integer
+  Property ProtocolId() As String
     Get
-      ' The stored string is converted to an integer, so this getter throws when the id is not
-      ' numeric.
-      Return CInt(m_protId)
+      ' The protocol's display name, which the protocol list uses as its id.
+      Return m_protId
     End Get
-    Set(ByVal value As Integer)
-      m_protId = CStr(value)
+    Set(ByVal value As String)
+      m_protId = value
     End Set
   End Property
   'returns and sets the number of fields of selected protocol
