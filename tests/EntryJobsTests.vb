@@ -43,6 +43,17 @@ Public Class EntryJobsTests
         Tap(chooser.btnSuivant)
     End Sub
 
+    ''' <summary>Loutre chosen from the shipped protocols with one piece of its file changed.</summary>
+    Private Shared Sub ChooseLoutreChanged(ByVal oldText As String, ByVal newText As String)
+        CloseEntryScreens()
+        Dim folder As String = NewDataFolder()
+        File.WriteAllText(folder & "XML_ProtocolDef.xml", File.ReadAllText(folder & "XML_ProtocolDef.xml").Replace(oldText, newText))
+        Dim chooser As frmEntryChoixProtocol = DefaultForm(Of frmEntryChoixProtocol)()
+        chooser.olistProtocoles = New clsProtocolesList(folder & "XML_ProtocolDef.xml")
+        chooser.selectedProtocolId = "Loutre"
+        chooser.multiSpecies = False
+    End Sub
+
     Private Shared Function Field(Of T As Control)(ByVal name As String) As T
         Return DefaultForm(Of frmEntryProtocol)().Tab.TabPages.Cast(Of TabPage).SelectMany(Function(p) p.Controls.Cast(Of Control)).OfType(Of T).Single(Function(c) c.Name = name)
     End Function
@@ -258,13 +269,7 @@ Public Class EntryJobsTests
 
     <Fact>
     Public Sub ANumberFieldKeepsTheFractionOfItsDefaultAndBoundsAndMayHaveNoDefault()
-        CloseEntryScreens()
-        Dim folder As String = NewDataFolder()
-        File.WriteAllText(folder & "XML_ProtocolDef.xml", File.ReadAllText(folder & "XML_ProtocolDef.xml").Replace("<max_bound>99</max_bound><precision>0</precision></constraints>" & vbLf & "        <default_value lastvalue=""False"">1<", "<max_bound>9.5</max_bound><precision>1</precision></constraints>" & vbLf & "        <default_value lastvalue=""False"">2.5<"))
-        Dim chooser As frmEntryChoixProtocol = DefaultForm(Of frmEntryChoixProtocol)()
-        chooser.olistProtocoles = New clsProtocolesList(folder & "XML_ProtocolDef.xml")
-        chooser.selectedProtocolId = "Loutre"
-        chooser.multiSpecies = False
+        ChooseLoutreChanged("<max_bound>99</max_bound><precision>0</precision></constraints>" & vbLf & "        <default_value lastvalue=""False"">1<", "<max_bound>9.5</max_bound><precision>1</precision></constraints>" & vbLf & "        <default_value lastvalue=""False"">2.5<")
         Try
             Assert.Empty(Dialogs(Sub() DefaultForm(Of frmEntryProtocol)().Show()))
             Dim nombre As CtlFieldInteger = Field(Of CtlFieldInteger)("numProt1")
@@ -280,13 +285,7 @@ Public Class EntryJobsTests
 
     <Fact>
     Public Sub AFieldMarkedLastValueKeepsItsValueForTheNextObservationTheOthersTakeTheirDefault()
-        CloseEntryScreens()
-        Dim folder As String = NewDataFolder()
-        File.WriteAllText(folder & "XML_ProtocolDef.xml", File.ReadAllText(folder & "XML_ProtocolDef.xml").Replace("<default_value lastvalue=""False"">1</default_value>", "<default_value lastvalue=""True"">1</default_value>"))
-        Dim chooser As frmEntryChoixProtocol = DefaultForm(Of frmEntryChoixProtocol)()
-        chooser.olistProtocoles = New clsProtocolesList(folder & "XML_ProtocolDef.xml")
-        chooser.selectedProtocolId = "Loutre"
-        chooser.multiSpecies = False
+        ChooseLoutreChanged("<default_value lastvalue=""False"">1</default_value>", "<default_value lastvalue=""True"">1</default_value>")
         Dim entry As frmEntryProtocol = DefaultForm(Of frmEntryProtocol)()
         Try
             entry.Show()
