@@ -35,6 +35,8 @@ Public Module TestSupport
             File.Copy(Path.Combine(DataSource, f), folder & f)
         Next
         DefaultForm(Of FormMain)().NSDossier = folder
+        ' The keyboard panel that FormMain's load makes: the entry screens show it on focus.
+        Fonctions.ClSIP = New ClassInputPannel
         DefaultForm(Of frmEntryChoixProtocol)().olistProtocoles = New clsProtocolesList(folder & "XML_ProtocolDef.xml")
         oProtocolsCurrentListObs = New Hashtable
         Return folder
